@@ -1,0 +1,57 @@
+Partial Class ShnFlacWavForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents test_show_get_folders_tab As System.Windows.Forms.Button
+    Friend WithEvents save_pos_siz As System.Windows.Forms.CheckBox
+    Friend WithEvents gen_cancel As System.Windows.Forms.Button
+    Friend WithEvents gen_GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents gen_show_get_folders_tab As System.Windows.Forms.Button
+    Friend WithEvents gen_execute_sel As System.Windows.Forms.Button
+    Friend WithEvents gen_set_ffp As System.Windows.Forms.CheckBox
+    Friend WithEvents gen_set_md5 As System.Windows.Forms.CheckBox
+    Friend WithEvents gen_clear_after As System.Windows.Forms.CheckBox
+    Friend WithEvents gen_execute As System.Windows.Forms.Button
+    Friend WithEvents gen_set_flac As System.Windows.Forms.CheckBox
+    Friend WithEvents gen_get_folder As System.Windows.Forms.Button
+    Friend WithEvents gen_get_subfolders As System.Windows.Forms.Button
+    Friend WithEvents gen_clear_sel As System.Windows.Forms.Button
+    Friend WithEvents gen_clear_all As System.Windows.Forms.Button
+    Friend WithEvents gen_DataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents gen_ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents gen_curr_file As System.Windows.Forms.Label
+    Friend WithEvents gen_curr_folder As System.Windows.Forms.Label
+    Friend WithEvents test_dgv_sel As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents test_dgv_folder As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_fs As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_ffp As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_md5_fs As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_md5_txt As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_md5_wav As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_md5_oth As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents test_dgv_msg As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents gen_timer_dgv As System.Windows.Forms.Timer
+    Friend WithEvents gen_get_output_folder As System.Windows.Forms.Button
+    Friend WithEvents gen_output_folder As System.Windows.Forms.ComboBox
+    Friend WithEvents Radio_gen_to As System.Windows.Forms.RadioButton
+    Friend WithEvents setup_listbox_gen_to As System.Windows.Forms.ListBox
+    Friend WithEvents wav_DataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents wav_ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents wav_curr_file As System.Windows.Forms.Label
+    Friend WithEvents wav_curr_folder As System.Windows.Forms.Label
+    Friend WithEvents wav_cancel As System.Windows.Forms.Button
+    Friend WithEvents wav_GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents wav_show_get_folders_tab As System.Windows.Forms.Button
+    Friend WithEvents wav_execute_sel As System.Windows.Forms.Button
+    Friend WithEvents wav_set_dgf As System.Windows.Forms.CheckBox
+    Friend WithEvents wav_clear_after As System.Windows.Forms.CheckBox
+    Friend WithEvents wav_execute As System.Windows.Forms.Button
+    Friend WithEvents wav_get_folder As System.Windows.Forms.Button
+    Friend WithEvents wav_get_subfolders As System.Windows.Forms.Button
+    Friend WithEvents wav_clear_sel As System.Windows.Forms.Button
+    Friend WithEvents wav_clear_all As System.Windows.Forms.Button
+    Friend WithEvents gen_set_spec As System.Windows.Forms.CheckBox
+    Friend WithEvents wav_set_spec As System.Windows.Forms.CheckBox
+    Friend WithEvents wav_output_folder As System.Windows.Forms.ComboBox
+    Friend WithEvents wav_get_output_folder As System.Windows.Forms.Button
+    Friend WithEvents wav_auto_off As System.Windows.Forms.CheckBox
+End Class

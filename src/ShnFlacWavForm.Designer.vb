@@ -1,0 +1,55 @@
+Partial Class ShnFlacWavForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents setip_sort As System.Windows.Forms.Button
+    Friend WithEvents setup_move_down As System.Windows.Forms.Button
+    Friend WithEvents setup_move_up As System.Windows.Forms.Button
+    Friend WithEvents Radio_to As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio_from As System.Windows.Forms.RadioButton
+    Friend WithEvents setup_listbox3 As System.Windows.Forms.ListBox
+    Friend WithEvents setup_ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents setup_get_folder As System.Windows.Forms.Button
+    Friend WithEvents setup_clr_sel As System.Windows.Forms.Button
+    Friend WithEvents setup_clr As System.Windows.Forms.Button
+    Friend WithEvents generate_tab As System.Windows.Forms.TabPage
+    Friend WithEvents test_tab As System.Windows.Forms.TabPage
+    Friend WithEvents wav_tab As System.Windows.Forms.TabPage
+    Friend WithEvents MainTab As System.Windows.Forms.TabControl
+    Friend WithEvents set_dgf_text As System.Windows.Forms.TextBox
+    Friend WithEvents autodigiflawfinder As System.Windows.Forms.TextBox
+    Friend WithEvents autodocument As System.Windows.Forms.TextBox
+    Friend WithEvents reloadfromfile As System.Windows.Forms.Button
+    Friend WithEvents savetofile As System.Windows.Forms.Button
+    Friend WithEvents cancelsettings As System.Windows.Forms.Button
+    Friend WithEvents savesettings As System.Windows.Forms.Button
+    Friend WithEvents set_dgf As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents test_cancel As System.Windows.Forms.Button
+    Friend WithEvents test_GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents test_clear_after As System.Windows.Forms.CheckBox
+    Friend WithEvents test_execute As System.Windows.Forms.Button
+    Friend WithEvents test_flac As System.Windows.Forms.CheckBox
+    Friend WithEvents test_get_folder As System.Windows.Forms.Button
+    Friend WithEvents test_get_subfolders As System.Windows.Forms.Button
+    Friend WithEvents test_clear_sel As System.Windows.Forms.Button
+    Friend WithEvents test_clear_all As System.Windows.Forms.Button
+    Friend WithEvents test_ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents test_curr_file As System.Windows.Forms.Label
+    Friend WithEvents test_curr_folder As System.Windows.Forms.Label
+    Friend WithEvents test_st5 As System.Windows.Forms.CheckBox
+    Friend WithEvents test_ffp As System.Windows.Forms.CheckBox
+    Friend WithEvents test_md5 As System.Windows.Forms.CheckBox
+    Friend WithEvents test_shn As System.Windows.Forms.CheckBox
+    Friend WithEvents test_DataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents test_timer_dgv As System.Windows.Forms.Timer
+    Friend WithEvents test_mycs_ffp As System.Windows.Forms.CheckBox
+    Friend WithEvents test_execute_sel As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip_test As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents OpenFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetAllSelColumnSelectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetAllSelColumnUnSelectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TestCurrentRowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents test_mycs_md5 As System.Windows.Forms.CheckBox
+End Class
