@@ -184,7 +184,7 @@ Partial Public Class ShnFlacWavForm
     ''' A path with no backslash, or one ending in a backslash, gives "". "C:\x\" gives "".
     ''' </summary>
     Public Function get_just_filename(ByVal fil As String) As String
-        Dim p As Integer = InStrRev(fil, "\")
+        Dim p As Integer = Math.Max(InStrRev(fil, "\"), InStrRev(fil, "/"))
         If ((p > 0) And (p < Len(fil))) Then
             get_just_filename = Mid(fil, p + 1, Len(fil) - p)
         Else
@@ -198,7 +198,7 @@ Partial Public Class ShnFlacWavForm
     ''' "".
     ''' </summary>
     Public Function get_parent_folder(ByVal fil As String) As String
-        Dim p As Integer = InStrRev(fil, "\")
+        Dim p As Integer = Math.Max(InStrRev(fil, "\"), InStrRev(fil, "/"))
         If ((p > 0) And (p < Len(fil))) Then
             get_parent_folder = Mid(fil, 1, p - 1)
         Else

@@ -410,7 +410,7 @@ Partial Public Class ShnFlacWavForm
 
             'get location of subject within folder string
             Dim slash_pos As Integer
-            slash_pos = InStrRev(fld_to_use, "\")
+            slash_pos = Math.Max(InStrRev(fld_to_use, "\"), InStrRev(fld_to_use, "/"))
             gen_curr_folder.Text = Mid(gen_fils(ii), 5, Len(gen_fils(ii)) - 4)
             ' The label is the folder path from the last part of fld_to_use on. For example,
             ' fld_to_use "D:\rec\show" (last backslash at 7) and folder "D:\rec\show\cd1" give
@@ -598,7 +598,7 @@ Partial Public Class ShnFlacWavForm
         ' "wav D:\rec\show" or "flacD:\rec\show". gen_file_spec relies on this layout.
         If Len(ext) = 3 Then ext = ext & " "
         'get location of subject within folder string
-        slash_pos = InStrRev(fil, "\")
+        slash_pos = Math.Max(InStrRev(fil, "\"), InStrRev(fil, "/"))
         ' A path with no backslash is not added.
         If slash_pos > 0 Then
             fld = Mid(fil, 1, slash_pos - 1)
