@@ -89,10 +89,10 @@ Partial Public Class ShnFlacWavForm
     End Sub
 
     Public Sub set_error_wav(ByVal s As String)
-        If err_list_gen = s Then
+        If err_list_wav = s Then
             Exit Sub
         End If
-        err_list_gen = s
+        err_list_wav = s
     End Sub
 
     Public Sub add_header_to_rpt(ByRef rpt As String, ByVal fil As String)

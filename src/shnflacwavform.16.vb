@@ -188,7 +188,7 @@ Partial Public Class ShnFlacWavForm
                 If right_old(t, 10) = " - working" Then
                     rtn += 1
                 End If
-            ElseIf t = "" Then
+            ElseIf t = "" Or t = "null" Then ' Mono gives "null" for a process with no window
                 rtn += 1
             End If
 
