@@ -26,6 +26,7 @@ Partial Public Class ShnFlacWavForm
         setup_wav_set_spec.Checked = Val(My.Settings.setup_wav_set_spec) <> 0
 
         test_flac.Checked = Val(My.Settings.setup_test_set_flac) <> 0
+        test_shn.Checked = Val(My.Settings.setup_test_set_shn) <> 0
         test_ffp.Checked = Val(My.Settings.setup_test_set_ffp) <> 0
         test_md5.Checked = Val(My.Settings.setup_test_set_md5) <> 0
         test_st5.Checked = Val(My.Settings.setup_test_set_st5) <> 0
@@ -33,6 +34,7 @@ Partial Public Class ShnFlacWavForm
         test_mycs_ffp.Checked = Val(My.Settings.setup_test_set_mycs_ffp) <> 0
 
         setup_test_set_flac.Checked = Val(My.Settings.setup_test_set_flac) <> 0
+        setup_test_set_shn.Checked = Val(My.Settings.setup_test_set_shn) <> 0
         setup_test_set_ffp.Checked = Val(My.Settings.setup_test_set_ffp) <> 0
         setup_test_set_md5.Checked = Val(My.Settings.setup_test_set_md5) <> 0
         setup_test_set_st5.Checked = Val(My.Settings.setup_test_set_st5) <> 0

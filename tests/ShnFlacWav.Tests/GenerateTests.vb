@@ -49,6 +49,7 @@ Public Class GenerateTests
         f.MainTab.SelectedTab = f.test_tab
         f.test_DataGridView.Rows.Clear()
         f.test_DataGridView.Rows.Add(-1, flacf)
+        untick_test_boxes(f)
         answer_boxes(DialogResult.No)
         f.test_execute.PerformClick()
         Dim test_row As DataGridViewRow = f.test_DataGridView.Rows(0)

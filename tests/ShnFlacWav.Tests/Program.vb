@@ -17,6 +17,9 @@ Public Module Program
     ''' process's executable here.</summary>
     Public loaded_work_folder As String
 
+    ''' <summary>What Load put into the Setup boxes, before any test changed them.</summary>
+    Public loaded_setup As String()
+
     ''' <summary>The program's My.Forms and My.Settings.</summary>
     Friend ReadOnly Property forms As Global.ShnFlacWav.My.MyProject.MyForms
         Get
@@ -41,10 +44,18 @@ Public Module Program
             forms.ShnFlacWavForm.Show()
             Application.DoEvents()
             loaded_work_folder = forms.ShnFlacWavForm.work_folder
+            loaded_setup = {forms.ShnFlacWavForm.autodocument.Text, forms.ShnFlacWavForm.dgf_max.Text, forms.ShnFlacWavForm.setup_ListBox1.Items(0)}
             forms.ShnFlacWavForm.work_folder = Path.GetDirectoryName(GetType(ShnFlacWavForm).Assembly.Location)
         End If
         Return forms.ShnFlacWavForm
     End Function
+
+    ''' <summary>No box of the Test tab ticked, as a new user leaves them: every check runs.</summary>
+    Public Sub untick_test_boxes(ByVal f As ShnFlacWavForm)
+        For Each c As CheckBox In {f.test_flac, f.test_shn, f.test_ffp, f.test_md5, f.test_st5, f.test_mycs_ffp, f.test_mycs_md5}
+            c.Checked = False
+        Next
+    End Sub
 
     ''' <summary>A new empty folder under root.</summary>
     Public Function new_folder(ByVal name As String) As String

@@ -5,9 +5,7 @@ Public Class StartTests
         Dim f As ShnFlacWavForm = main_form()
 
         Assert.Equal(New String() {"Make Wavs", "Test", "Generate", "Setup Picks", "Setup"}, f.MainTab.TabPages.Cast(Of TabPage).Select(Function(t) t.Text).ToArray())
-        Assert.Equal("gd, ph", f.autodocument.Text)
-        Assert.Equal("2", f.dgf_max.Text)
-        Assert.Equal(from_folder, f.setup_ListBox1.Items(0))
+        Assert.Equal({"gd, ph", "2", from_folder}, loaded_setup)
         Assert.Equal(from_folder, f.fld(0))
         Assert.Equal(1, f.last_fld)
         Assert.True(Directory.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "ShnFlacWav", "temp")))

@@ -8,12 +8,6 @@ Public Class TestTabTests
         Return f.test_DataGridView.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("test_dgv_folder").Value = fld)
     End Function
 
-    Private Sub untick_all(ByVal f As ShnFlacWavForm)
-        For Each c As CheckBox In {f.test_flac, f.test_shn, f.test_ffp, f.test_md5, f.test_st5, f.test_mycs_ffp, f.test_mycs_md5}
-            c.Checked = False
-        Next
-    End Sub
-
     ''' <summary>
     ''' A show with good and damaged flac and shn files and md5, ffp and st5 lists, tested as a new
     ''' user does with no box ticked: every kind present is checked.
@@ -22,7 +16,7 @@ Public Class TestTabTests
     Public Sub test_all_checks_files_and_lists_and_marks_the_row()
         Dim f As ShnFlacWavForm = main_form()
         f.test_DataGridView.Rows.Clear()
-        untick_all(f)
+        untick_test_boxes(f)
         Dim show As String = new_folder("show")
         write_flac(Path.Combine(show, "01.flac"), 1)
         write_flac(Path.Combine(show, "02.flac"), 2)
@@ -72,7 +66,7 @@ Public Class TestTabTests
     Public Sub mychecksums_alone_checks_md5_and_ffp_lines_in_green()
         Dim f As ShnFlacWavForm = main_form()
         f.test_DataGridView.Rows.Clear()
-        untick_all(f)
+        untick_test_boxes(f)
         Dim show As String = new_folder("mycs")
         write_flac(Path.Combine(show, "01.flac"), 1)
         write_flac(Path.Combine(show, "02.flac"), 2)
@@ -106,7 +100,7 @@ Public Class TestTabTests
     Public Sub test_selected_and_current_row_test_only_their_rows()
         Dim f As ShnFlacWavForm = main_form()
         f.test_DataGridView.Rows.Clear()
-        untick_all(f)
+        untick_test_boxes(f)
         Dim a As String = new_folder("sel_a")
         Dim b As String = new_folder("sel_b")
         For Each fld As String In {a, b}
