@@ -106,13 +106,12 @@ Public Class GenerateTests
         Dim show As String = new_folder("bd1977")
         write_flac(Path.Combine(show, "01.flac"), 1)
         gen_row(f, show, "", f.gen_set_spec)
-        Dim lb_mode As Reflection.FieldInfo = GetType(ShnFlacWavForm).GetField("lb_mode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        lb_mode.SetValue(f, -1)
+        set_lb_mode(f, -1)
         Try
             answer_boxes(DialogResult.No)
             f.gen_execute.PerformClick()
         Finally
-            lb_mode.SetValue(f, 0)
+            set_lb_mode(f, 0)
         End Try
 
         Dim spec As String = File.ReadAllText(Path.Combine(show, "lbdir-bd1977.txt"))

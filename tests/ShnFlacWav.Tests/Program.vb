@@ -57,6 +57,11 @@ Public Module Program
         Next
     End Sub
 
+    ''' <summary>Sets lb_mode as the -lb switch does at the start (-1), or back to 0.</summary>
+    Public Sub set_lb_mode(ByVal f As ShnFlacWavForm, ByVal value As Integer)
+        GetType(ShnFlacWavForm).GetField("lb_mode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, value)
+    End Sub
+
     ''' <summary>A new empty folder under root.</summary>
     Public Function new_folder(ByVal name As String) As String
         Dim fld As String = Path.Combine(root, name)

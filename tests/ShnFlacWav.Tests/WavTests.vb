@@ -142,8 +142,7 @@ Public Class WavTests
         f.wav_auto_off.Checked = False
         f.autodocument.Text = "gd, ph"
         f.autodigiflawfinder.Text = " PH "
-        Dim lb_mode As Reflection.FieldInfo = GetType(ShnFlacWavForm).GetField("lb_mode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        lb_mode.SetValue(f, -1)
+        set_lb_mode(f, -1)
         Try
             For Each name As String In {"gd77", "ph99", "bd1990", "other"}
                 f.wav_row_add(Path.Combine(root, name), "")
@@ -152,7 +151,7 @@ Public Class WavTests
             f.wav_set_dgf.Checked = True
             f.wav_row_add(Path.Combine(root, "gd78"), "")
         Finally
-            lb_mode.SetValue(f, 0)
+            set_lb_mode(f, 0)
         End Try
 
         Dim flags = Function(name As String) {CInt(row_of(Path.Combine(root, name)).Cells("wav_dgv_spec").Value), CInt(row_of(Path.Combine(root, name)).Cells("wav_dgv_dgf").Value)}
