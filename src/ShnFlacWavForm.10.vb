@@ -412,8 +412,8 @@ Partial Public Class ShnFlacWavForm
             last_test_dgv_drop_table = 0
             ' A bound of the directory count fits indices 1..count. If an error occurs during the
             ' loop, the subfolders stored so far are kept.
-            ReDim test_dgv_drop_table(My.Computer.FileSystem.GetDirectories(folder).Count)
             Try
+                ReDim test_dgv_drop_table(My.Computer.FileSystem.GetDirectories(folder).Count)
                 For Each subfolder In My.Computer.FileSystem.GetDirectories(folder)
                     last_test_dgv_drop_table = last_test_dgv_drop_table + 1
                     test_dgv_drop_table(last_test_dgv_drop_table) = subfolder
@@ -583,8 +583,8 @@ Partial Public Class ShnFlacWavForm
             gen_grid_width = gen_DataGridView.Width
             gen_grid_height = gen_DataGridView.Height
 
-            wav_grid_width = gen_DataGridView.Width
-            wav_grid_height = gen_DataGridView.Height
+            wav_grid_width = wav_DataGridView.Width
+            wav_grid_height = wav_DataGridView.Height
 
             ' When a size was saved, it becomes the baseline form size and the grids shift by
             ' saved minus current. A 600 grid on an 800 form with a saved 900 gives 700.
@@ -729,6 +729,7 @@ Partial Public Class ShnFlacWavForm
 
     Private Sub OpenFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFolderToolStripMenuItem.Click
         Dim fil1 As String
+        If test_DataGridView.CurrentRow Is Nothing Then Exit Sub ' no row to act on
         ' Column 1 holds the current row's folder path.
         fil1 = test_DataGridView.CurrentRow.Cells(1).Value
         open_volume(fil1)

@@ -277,8 +277,8 @@ Partial Public Class ShnFlacWavForm
             last_gen_dgv_drop_table = 0
             ' The array is sized to the subfolder count plus the unused slot 0. If listing fails,
             ' the Catch keeps the entries collected so far.
-            ReDim gen_dgv_drop_table(My.Computer.FileSystem.GetDirectories(targ).Count) 'starts w/row 1
             Try
+                ReDim gen_dgv_drop_table(My.Computer.FileSystem.GetDirectories(targ).Count) 'starts w/row 1
                 For Each subfld In My.Computer.FileSystem.GetDirectories(targ)
                     ' add a row for this folder  #like drop
                     last_gen_dgv_drop_table = last_gen_dgv_drop_table + 1
@@ -457,7 +457,7 @@ Partial Public Class ShnFlacWavForm
         Dim last_tm As Date
         last_tm = Now
         gen_row_err_cnt = 0
-        test_tot_err_cnt = 0
+        gen_tot_err_cnt = 0
         i = 0
         gen_cnt = 0
         If gen_DataGridView.Rows.Count = 0 Then
@@ -483,9 +483,9 @@ Partial Public Class ShnFlacWavForm
         ' set flac level
         Dim tb As String
         tb = gen_flac_level.Text
-        ' The level is compared as text, not as a number. Empty text fails the test and falls back
-        ' to -6, and the flag keeps a space on each side.
-        If (tb >= "1" AndAlso tb <= "8") Then
+        ' The level is compared as text, not as a number: one character from "1" to "8". Anything
+        ' else falls back to -6, and the flag keeps a space on each side.
+        If (Len(tb) = 1 AndAlso tb >= "1" AndAlso tb <= "8") Then
             flac1_gen = " -" & gen_flac_level.Text & " "
         Else
             flac1_gen = " -6 "
@@ -547,8 +547,6 @@ Partial Public Class ShnFlacWavForm
 
         gen_ProgressBar.Value = gen_ProgressBar.Maximum
 
-        ' gen_tot_err_cnt is not reset at the start of a run, so errors from an earlier run also
-        ' suppress the clear-grid prompt.
         If gen_tot_err_cnt = 0 And sel <> 1 Then  'this is for the cancel button
             out = out & vbCrLf & "do you want to clear the grid?"
             If MsgBox(out, MsgBoxStyle.YesNo) = vbYes Then

@@ -206,13 +206,14 @@ Partial Public Class ShnFlacWavForm
         End If
 
         ' begin flac chk
-        If gen_flac_cnt > 0 And make_flac = -1 And
+        If (gen_flac_cnt > 0 Or make_ffp = -1 Or make_st5 = -1 Or make_md5 = -1 Or make_spec = -1) And make_flac = -1 And
         err_list_gen = "" And
         gen_cancel.Text <> "Canceled" _
         Then
             ' gen_flac_cnt was reset to 0 at the start of this call. The output folder is created
-            ' only when the flac gathering raised it, so an empty source leaves no empty .flacf
-            ' folder behind. If creation fails, the error is recorded and conversion is skipped.
+            ' when the flac gathering raised it or a later stage scans it, so a source with nothing
+            ' to convert and no other stage leaves no empty .flacf folder behind. If creation
+            ' fails, the error is recorded and conversion is skipped.
             If Not FileIO.FileSystem.DirectoryExists(flac_dir) Then
                 Try
                     FileIO.FileSystem.CreateDirectory(flac_dir)
@@ -220,7 +221,7 @@ Partial Public Class ShnFlacWavForm
                     set_error_gen("error: " & ex.Message)
                 End Try
             End If
-            If err_list_gen = "" Then
+            If err_list_gen = "" And gen_flac_cnt > 0 Then
                 gen_file_flac(rpt, from_dir, flac_dir)
             End If
         End If
@@ -250,8 +251,8 @@ Partial Public Class ShnFlacWavForm
             End If
             ' first level
             Try
-                ' Later stages scan flac_dir. That is the converted output when conversion ran,
-                ' and the source folder otherwise.
+                ' Later stages scan flac_dir. That is the conversion's output folder when
+                ' conversion is ticked, and the source folder otherwise.
                 For Each foundFile_1 As String In My.Computer.FileSystem.GetFiles(flac_dir)
                     If gen_cancel.Text = "Canceled" Or err_list_gen > "" Then
                         Exit Sub

@@ -24,6 +24,9 @@ Partial Public Class ShnFlacWavForm
         Dim err_pos As Integer
 
         add_header_to_rpt(rpt, "flac file gen")
+        ' A source at a drive root, such as "E:\", ends with its separator, so fld_to gets one too
+        ' and the Replaces below keep it between fld_to and the file's path.
+        If right_old(fld, 1) = "\" Then fld_to = fld_to & "\"
 
         For ii = 1 To last_gen_fils
 
@@ -137,6 +140,7 @@ Partial Public Class ShnFlacWavForm
 
                             Else
                                 ' Empty stderr means no result line, so stdout is shown instead.
+                                gen_flac_err_cnt = gen_flac_err_cnt + 1
                                 rpt = rpt & gen_curr_file.Text & ": failed - " & out_list & vbCrLf
                             End If
 

@@ -52,8 +52,11 @@ Partial Public Class ShnFlacWavForm
             ' The .md5 file is created only after md5deep has finished, so it is not in the
             ' listing it holds.
             AProcess.Start()
+            ' stderr is read alongside stdout, so a long error listing can't fill its pipe and
+            ' stop md5deep before stdout ends.
+            Dim sErrorRead = AProcess.StandardError.ReadToEndAsync()
             sOutput = AProcess.StandardOutput.ReadToEnd()
-            sError = AProcess.StandardError.ReadToEnd()
+            sError = sErrorRead.Result
 
             AProcess.WaitForExit()
             AProcess.Close()
@@ -466,10 +469,10 @@ Partial Public Class ShnFlacWavForm
             s = w.SelectedPath
             last_wav_dgv_drop_table = 0
             ' Only the immediate subfolders are queued, each as its own row.
-            ReDim wav_dgv_drop_table(My.Computer.FileSystem.GetDirectories(s).Count)
             ' An error while listing keeps the entries gathered so far, and they are still queued
             ' when at least one was found.
             Try
+                ReDim wav_dgv_drop_table(My.Computer.FileSystem.GetDirectories(s).Count)
                 For Each foundFileAllDirectories As String In My.Computer.FileSystem.GetDirectories(s)
                     last_wav_dgv_drop_table = last_wav_dgv_drop_table + 1
                     wav_dgv_drop_table(last_wav_dgv_drop_table) = foundFileAllDirectories

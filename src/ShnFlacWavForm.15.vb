@@ -305,6 +305,10 @@ Partial Public Class ShnFlacWavForm
 
         Dim fld_out, rt, optionstr, thru_err As String
 
+        ' A source at a drive root, such as "E:\", ends with its separator, so fld_to gets one too
+        ' and the Replaces below keep it between fld_to and the file's path.
+        If right_old(fld, 1) = "\" Then fld_to = fld_to & "\"
+
         If wav_set_thru_errors.Checked Then
             ' optionstr is placed directly before the quoted output path, so each option string
             ' has to end with whatever introduces that path.
@@ -408,8 +412,8 @@ Partial Public Class ShnFlacWavForm
                                     End If
                                 End If
                             Else
-                                ' Empty stderr from flac is reported as failed but does not raise
-                                ' wav_wav_err_cnt.
+                                ' Empty stderr from flac is reported as failed.
+                                wav_wav_err_cnt = wav_wav_err_cnt + 1
                                 rpt = rpt & wav_curr_file.Text & ": failed - " & stdOutput & vbNewLine
                             End If
                         Catch ex As System.Exception
@@ -591,6 +595,7 @@ Partial Public Class ShnFlacWavForm
 
         Dim fld_chosen As String
 
+        If gen_DataGridView.CurrentRow Is Nothing Then Exit Sub ' no row to act on
         fld_chosen = gen_DataGridView.CurrentRow.Cells("gen_dgv_from").Value()
 
         open_volume(fld_chosen)

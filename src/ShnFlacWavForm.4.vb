@@ -162,7 +162,7 @@ Partial Public Class ShnFlacWavForm
         Dim fbd As New FolderBrowserDialog
 
         array_cnt = 0
-        fdlg.InitialDirectory = Environment.SpecialFolder.MyComputer
+        fdlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
 
         fdlg.Filter = "exe files (*.exe)|*.exe"
         fdlg.FilterIndex = 2

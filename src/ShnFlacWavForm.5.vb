@@ -140,7 +140,7 @@ Partial Public Class ShnFlacWavForm
         Dim si As String
         Dim sn As String
         Try
-            Dim sr As New IO.StreamReader(DestinationFile)
+            Using sr As New IO.StreamReader(DestinationFile)
             Do While sr.EndOfStream = False
                 s = sr.ReadLine
                 ' Splitting at the first "=" keeps any later "=" in the value. So "autodocument
@@ -236,7 +236,7 @@ Partial Public Class ShnFlacWavForm
                     End Select
                 End If
             Loop
-            sr.Close()
+            End Using
             ' Settings are applied and saved only after every line has parsed. Any exception while
             ' reading skips both steps.
             load_settings()

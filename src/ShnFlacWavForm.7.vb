@@ -158,9 +158,9 @@ Partial Public Class ShnFlacWavForm
 
         Application.DoEvents()
 
-        If (test_ffp_cnt > 0 And (test_ffp.Checked = True Or test_all = TriState.True)) _
+        If ((test_ffp_cnt > 0 And (test_ffp.Checked = True Or test_all = TriState.True)) _
         Or (test_st5_cnt > 0 And (test_st5.Checked = True Or test_all = TriState.True)) _
-        Or (test_mycs_cnt > 0 And (test_mycs_ffp.Checked = True Or test_all = TriState.True)) _
+        Or (test_mycs_cnt > 0 And (test_mycs_ffp.Checked = True Or test_all = TriState.True))) _
         And err_list_test = "" And test_cancel.Text <> "Canceled" Then _
         Call test_file_ffp(rpt)
 
@@ -169,8 +169,8 @@ Partial Public Class ShnFlacWavForm
         Application.DoEvents()
 
 
-        If (test_md5_cnt > 0 And (test_md5.Checked = True Or test_all = TriState.True)) _
-        Or (test_mycs_cnt > 0 And (test_mycs_md5.Checked = True Or test_all = TriState.True)) _
+        If ((test_md5_cnt > 0 And (test_md5.Checked = True Or test_all = TriState.True)) _
+        Or (test_mycs_cnt > 0 And (test_mycs_md5.Checked = True Or test_all = TriState.True))) _
         And err_list_test = "" And test_cancel.Text <> "Canceled" Then Call test_file_md5(rpt)
 
         If test_cancel.Text = "Canceled" Or err_list_test > "" Then Exit Sub
@@ -267,6 +267,7 @@ Partial Public Class ShnFlacWavForm
 
         Dim rw As Integer
         Dim rpt As String = ""
+        If test_DataGridView.CurrentCell Is Nothing Then Exit Sub ' no row to act on
         Me.Cursor = Cursors.WaitCursor
 
         ' A single-row test runs the bar from 0 to 1, so it shows only done or not done.

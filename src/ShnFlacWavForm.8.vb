@@ -95,7 +95,7 @@ Partial Public Class ShnFlacWavForm
                         ' read the file into the array
                         chk_file_cnt = 0
                         Try
-                            Dim objReader As New StreamReader(fils(i))
+                            Using objReader As New StreamReader(fils(i))
                             Do While objReader.EndOfStream = False
                                 tmp_str = objReader.ReadLine()
                                 parse_line(tmp_str, md5_key, md5_name, md5_mode)
@@ -114,7 +114,7 @@ Partial Public Class ShnFlacWavForm
                                     chk_md5_mode(chk_file_cnt) = md5_mode
                                 End If
                             Loop
-                            objReader.Close()
+                            End Using
                         Catch Ex As Exception
                             set_error("error: " & Ex.Message)
                             ' A list that cannot be read ends this pass. The second pass still
@@ -307,7 +307,7 @@ Partial Public Class ShnFlacWavForm
                             Next
 stop_lookup_loop:
                             Try
-                                Dim objReader As New StreamReader(fils(i))
+                                Using objReader As New StreamReader(fils(i))
                                 Do While objReader.EndOfStream = False
                                     tmp_str = objReader.ReadLine()
                                     parse_line(tmp_str, md5_key, md5_name, md5_mode)
@@ -324,7 +324,7 @@ stop_lookup_loop:
                                         chk_md5_mode(chk_file_cnt) = md5_mode
                                     End If
                                 Loop
-                                objReader.Close()
+                                End Using
                             Catch Ex As Exception
                                 set_error("error: " & Ex.Message)
                                 Exit For

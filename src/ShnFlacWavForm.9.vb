@@ -62,7 +62,7 @@ Partial Public Class ShnFlacWavForm
                 ffp_cksum_cnt = 0
 
                 Try
-                    Dim sw_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
                     Do While sw_ffp_file.EndOfStream = False
                         line_data = sw_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
@@ -80,7 +80,7 @@ Partial Public Class ShnFlacWavForm
                         End If
 
                     Loop
-                    sw_ffp_file.Close()
+                    End Using
 
                 Catch ex As Exception
                     set_error("error: " & ex.Message)
@@ -193,7 +193,7 @@ Partial Public Class ShnFlacWavForm
                 ffp_cksum_cnt = 0
 
                 Try
-                    Dim sw_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
                     Do While sw_ffp_file.EndOfStream = False
                         line_data = sw_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
@@ -211,7 +211,7 @@ Partial Public Class ShnFlacWavForm
                         End If
 
                     Loop
-                    sw_ffp_file.Close()
+                    End Using
 
                 Catch ex As Exception
                     set_error("error: " & ex.Message)
@@ -339,7 +339,7 @@ Partial Public Class ShnFlacWavForm
                                         md5_skip_flag = -1
                                     Else
                                         md5_skip_flag = 0
-                                        If LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
+                                        If Len(err_data) > 3 AndAlso LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
                                             rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
                                         ElseIf InStr(1, err_data, "warning: cannot open non-existent file") > 0 Then
                                             rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
@@ -420,7 +420,7 @@ Partial Public Class ShnFlacWavForm
                 Next
 
                 Try
-                    Dim sw_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
                     Do While sw_ffp_file.EndOfStream = False
                         line_data = sw_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
@@ -437,7 +437,7 @@ Partial Public Class ShnFlacWavForm
                         End If
 
                     Loop
-                    sw_ffp_file.Close()
+                    End Using
 
                 Catch ex As Exception
                     set_error("error: " & ex.Message)
@@ -563,7 +563,7 @@ Partial Public Class ShnFlacWavForm
                                         md5_skip_flag = -1
                                     Else
                                         md5_skip_flag = 0
-                                        If LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
+                                        If Len(err_data) > 3 AndAlso LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
                                             rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
                                         ElseIf InStr(1, err_data, "warning: cannot open non-existent file") > 0 Then
                                             rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine

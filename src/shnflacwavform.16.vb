@@ -34,6 +34,7 @@ Partial Public Class ShnFlacWavForm
         Dim out_folder As String    ' output folder
         Dim fld As String           ' folder to open
 
+        If gen_DataGridView.CurrentCell Is Nothing Then Exit Sub ' no row to act on
         Dim r As Integer = Val(gen_DataGridView.CurrentCell.RowIndex)
 
         fn = CStr(gen_DataGridView.Rows(r).Cells("gen_dgv_from").Value)
@@ -56,6 +57,7 @@ Partial Public Class ShnFlacWavForm
 
     Private Sub wav_OpenfoldernameofcurrentrowinwindowsexplorerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles wav_OpenfoldernameofcurrentrowinwindowsexplorerToolStripMenuItem.Click
 
+        If wav_DataGridView.CurrentRow Is Nothing Then Exit Sub ' no row to act on
         Dim fn As String = CStr(wav_DataGridView.CurrentRow.Cells("wav_dgv_from").Value)
 
         open_volume(fn)
@@ -152,6 +154,7 @@ Partial Public Class ShnFlacWavForm
         Dim out_folder As String    ' output folder
         Dim fld As String           ' folder to open
 
+        If wav_DataGridView.CurrentCell Is Nothing Then Exit Sub ' no row to act on
         Dim r As Integer = Val(wav_DataGridView.CurrentCell.RowIndex)
 
         fn = CStr(wav_DataGridView.Rows(r).Cells("wav_dgv_from").Value)

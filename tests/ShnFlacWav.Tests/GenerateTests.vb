@@ -77,6 +77,22 @@ Public Class GenerateTests
         Assert.Equal(0, New FileInfo(Path.Combine(out, "gexists.flacf", "01.flac")).Length)
     End Sub
 
+    ''' <summary>With flac and ffp ticked, a folder with no wav to convert is no error.</summary>
+    <Fact>
+    Public Sub a_folder_with_nothing_to_convert_is_no_error()
+        Dim f As ShnFlacWavForm = main_form()
+        Dim show As String = new_folder("gnowav")
+        write_flac(Path.Combine(show, "01.flac"), 1)
+        Dim out As String = new_folder("gen_out_nowav")
+        Dim row As DataGridViewRow = gen_row(f, show, out, f.gen_set_flac, f.gen_set_ffp)
+
+        answer_boxes(DialogResult.No)
+        f.gen_execute.PerformClick()
+
+        Assert.DoesNotContain("error", CStr(row.Cells("gen_dgv_msg").Value))
+        Assert.DoesNotContain("Folders with error", messages(0))
+    End Sub
+
     ''' <summary>
     ''' The Setup level 1 to 8 goes to flac; anything else gives level 6. Levels 1 and 2 write
     ''' blocks of 1152 samples, the others 4096 (the STREAMINFO minimum block size).

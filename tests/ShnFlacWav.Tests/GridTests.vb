@@ -70,9 +70,15 @@ Public Class GridTests
         Assert.Equal(0, f.test_DataGridView.Rows.Count)
     End Sub
 
-    ''' <summary>The context menus open a row's folder or its output folder; here Mono can't, and says which.</summary>
+    ''' <summary>
+    ''' The context menus open a row's folder or its output folder; here Mono can't, and says which.
+    ''' With no row they do nothing.
+    ''' </summary>
     <Fact>
     Public Sub open_folder_menus_open_the_row_and_output_folders()
+        f.test_DataGridView.Rows.Clear()
+        f.OpenFolderToolStripMenuItem.PerformClick()
+
         f.wav_DataGridView.Rows.Clear()
         f.wav_row_add(Path.Combine(root, "open-show"), "")
         f.wav_output_folder.Text = "/music/out"
