@@ -594,7 +594,7 @@ Partial Public Class ShnFlacWavForm
         ' Do spec existence checking based on 4 character extension to sub folder
         Dim fld As String = ""
         Dim ext As String
-        Dim add_fil_to_tbl_for_spec As Integer
+        Dim idx As Integer
         Dim slash_pos As Integer
 
         ext = get_file_extension(fil)
@@ -607,14 +607,14 @@ Partial Public Class ShnFlacWavForm
         If slash_pos > 0 Then
             fld = Mid(fil, 1, slash_pos - 1)
             fld = ext & fld
-            For add_fil_to_tbl_for_spec = 1 To last_gen_fils
-                If gen_fils(add_fil_to_tbl_for_spec) = fld Then
+            For idx = 1 To last_gen_fils
+                If gen_fils(idx) = fld Then
                     Exit For
                 End If
             Next
             ' After the loop the index rests on the matching entry when one exists, so each folder
             ' is added only once per extension.
-            If gen_fils(add_fil_to_tbl_for_spec) = fld Then Exit Sub
+            If gen_fils(idx) = fld Then Exit Sub
             last_gen_fils = last_gen_fils + 1
             gen_fils(last_gen_fils) = fld
         End If

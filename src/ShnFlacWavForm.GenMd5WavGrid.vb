@@ -501,9 +501,9 @@ Partial Public Class ShnFlacWavForm
         Dim msg As String
         Dim grid_msg As String = ""
         Dim s1 As Integer = 0
-        Dim dt12 As DateTime
+        Dim start_time As DateTime
 
-        dt12 = Now
+        start_time = Now
 
         wav_row_err_cnt = 0
         wav_tot_err_cnt = 0
@@ -566,7 +566,7 @@ Partial Public Class ShnFlacWavForm
             msg = msg & "Folders with error: " & Format(wav_row_err_cnt, "0") & vbNewLine
         End If
         ' Elapsed minutes to one decimal; a 90-second run shows 1.5.
-        msg = msg & "Completion time(minutes): " & Format(Now.Subtract(dt12).TotalMinutes, "0.0")
+        msg = msg & "Completion time(minutes): " & Format(Now.Subtract(start_time).TotalMinutes, "0.0")
 
         wav_ProgressBar.Value = wav_ProgressBar.Maximum
         ' The offer to clear the grid appears only after an error-free run that was not limited to

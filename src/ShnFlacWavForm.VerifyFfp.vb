@@ -26,7 +26,7 @@ Partial Public Class ShnFlacWavForm
         Dim ffp_cksum_cnt As Integer
         Dim index_fs As Integer
         Dim fs_cksum_cnt As Integer
-        Dim index_altered_wells As Integer
+        Dim index_ffp As Integer
         fs_cksum_cnt = 0
 
         If test_ffp.Checked = True Or test_all = True Then
@@ -62,9 +62,9 @@ Partial Public Class ShnFlacWavForm
                 ffp_cksum_cnt = 0
 
                 Try
-                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
-                    Do While sw_ffp_file.EndOfStream = False
-                        line_data = sw_ffp_file.ReadLine
+                    Using sr_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Do While sr_ffp_file.EndOfStream = False
+                        line_data = sr_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
                         parse_line(line_data, ffp_md5, ffp_line_fn, ffp_mycs_in_ffp_flag)
 
@@ -93,7 +93,7 @@ Partial Public Class ShnFlacWavForm
                 Application.DoEvents()
                 add_header_to_rpt(rpt, fils(index4))
 
-                For index_altered_wells = 1 To ffp_cksum_cnt
+                For index_ffp = 1 To ffp_cksum_cnt
                     Try
                         Dim ps As New Process
                         ps.StartInfo.CreateNoWindow = True
@@ -103,7 +103,7 @@ Partial Public Class ShnFlacWavForm
                         ps.StartInfo.RedirectStandardError = True
                         ps.StartInfo.FileName = work_folder & "\metaflac.exe"
                         ps.StartInfo.WorkingDirectory = test_curr_folder.Text
-                        ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_altered_wells), """", "") & qt & " --show-md5sum"
+                        ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_ffp), """", "") & qt & " --show-md5sum"
                         ps.Start()
                         Dim out_data As String = ps.StandardOutput.ReadToEnd
                         Dim err_data As String = ps.StandardError.ReadToEnd
@@ -112,22 +112,22 @@ Partial Public Class ShnFlacWavForm
 
                         Application.DoEvents()
                         'check result of the flac command
-                        If Mid(out_data, 1, 32) = ffp_cksum(index_altered_wells) Then
-                            rpt = rpt & ffp_fn(index_altered_wells) & ": ok" & vbNewLine
+                        If Mid(out_data, 1, 32) = ffp_cksum(index_ffp) Then
+                            rpt = rpt & ffp_fn(index_ffp) & ": ok" & vbNewLine
                             md5_skip_flag = -1
                         Else
                             md5_skip_flag = 0
                             If err_data = "" Then
-                                rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
+                                rpt = rpt & ffp_fn(index_ffp) & ": checksum did not match" & vbNewLine
                             ElseIf InStr(1, err_data, "ERROR_OPENING_FILE") > 0 Then
-                                rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
+                                rpt = rpt & ffp_fn(index_ffp) & ": file not found" & vbNewLine
                             Else
-                                rpt = rpt & ffp_fn(index_altered_wells) & ": " & err_data & vbNewLine
+                                rpt = rpt & ffp_fn(index_ffp) & ": " & err_data & vbNewLine
                             End If
                         End If
 
                         For index_fs = 1 To fs_cksum_cnt
-                            If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                            If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                 If fs_cksum_match(index_fs) = 0 Then
                                     Exit For
                                 End If
@@ -138,7 +138,7 @@ Partial Public Class ShnFlacWavForm
                             End If
                         Next index_fs
 
-                        If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                        If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                             Continue For
                         End If
 
@@ -147,9 +147,9 @@ Partial Public Class ShnFlacWavForm
                             set_error("folder has too many ffp checksums in it")
                             Exit Sub
                         End If
-                        fs_cksum(fs_cksum_cnt) = ffp_cksum(index_altered_wells)
-                        fs_fn(fs_cksum_cnt) = ffp_fn(index_altered_wells)
-                        fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_altered_wells)
+                        fs_cksum(fs_cksum_cnt) = ffp_cksum(index_ffp)
+                        fs_fn(fs_cksum_cnt) = ffp_fn(index_ffp)
+                        fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_ffp)
                         If md5_skip_flag = -1 Then
                             fs_cksum_match(fs_cksum_cnt) = 0
                         Else
@@ -193,9 +193,9 @@ Partial Public Class ShnFlacWavForm
                 ffp_cksum_cnt = 0
 
                 Try
-                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
-                    Do While sw_ffp_file.EndOfStream = False
-                        line_data = sw_ffp_file.ReadLine
+                    Using sr_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Do While sr_ffp_file.EndOfStream = False
+                        line_data = sr_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
                         parse_line(line_data, ffp_md5, ffp_line_fn, ffp_mycs_in_ffp_flag)
 
@@ -220,18 +220,18 @@ Partial Public Class ShnFlacWavForm
 
                 Application.DoEvents()
                 add_header_to_rpt(rpt, fils(index4))
-                For index_altered_wells = 1 To ffp_cksum_cnt
+                For index_ffp = 1 To ffp_cksum_cnt
                     For index_fs = 1 To fs_cksum_cnt
-                        If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                        If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                             Exit For
                         End If
                     Next
-                    If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) And fs_cksum_match(index_fs) = 0 Then
-                        rpt = rpt & ffp_fn(index_altered_wells) & ": skipped" & vbNewLine
+                    If ffp_cksum(index_ffp) = fs_cksum(index_fs) And fs_cksum_match(index_fs) = 0 Then
+                        rpt = rpt & ffp_fn(index_ffp) & ": skipped" & vbNewLine
                         Continue For
                     End If
 
-                    file_ext = get_file_extension(ffp_fn(index_altered_wells))
+                    file_ext = get_file_extension(ffp_fn(index_ffp))
                     Select Case file_ext
                         Case "flac"
                             Try
@@ -243,7 +243,7 @@ Partial Public Class ShnFlacWavForm
                                 ps.StartInfo.RedirectStandardError = True
                                 ps.StartInfo.FileName = work_folder & "\metaflac.exe"
                                 ps.StartInfo.WorkingDirectory = test_curr_folder.Text
-                                ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_altered_wells), """", "") & qt & " --show-md5sum"
+                                ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_ffp), """", "") & qt & " --show-md5sum"
                                 ps.Start()
                                 Dim out_data As String = ps.StandardOutput.ReadToEnd
                                 Dim err_data As String = ps.StandardError.ReadToEnd
@@ -251,22 +251,22 @@ Partial Public Class ShnFlacWavForm
                                 ps.Close()
                                 Application.DoEvents()
                                 'check result of the flac command
-                                If Mid(out_data, 1, 32) = ffp_cksum(index_altered_wells) Then
-                                    rpt = rpt & ffp_fn(index_altered_wells) & ": ok" & vbNewLine
+                                If Mid(out_data, 1, 32) = ffp_cksum(index_ffp) Then
+                                    rpt = rpt & ffp_fn(index_ffp) & ": ok" & vbNewLine
                                     md5_skip_flag = -1
                                 Else
                                     md5_skip_flag = 0
                                     If err_data = "" Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": checksum did not match" & vbNewLine
                                     ElseIf InStr(1, err_data, "ERROR_OPENING_FILE") > 0 Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": file not found" & vbNewLine
                                     Else
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": " & err_data & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": " & err_data & vbNewLine
                                     End If
                                 End If
 
                                 For index_fs = 1 To fs_cksum_cnt
-                                    If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                    If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                         If fs_cksum_match(index_fs) = 0 Then
                                             Exit For
                                         End If
@@ -277,7 +277,7 @@ Partial Public Class ShnFlacWavForm
                                     End If
                                 Next index_fs
 
-                                If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                     Continue For
                                 End If
 
@@ -286,9 +286,9 @@ Partial Public Class ShnFlacWavForm
                                     set_error("folder has too many ffp checksums in it")
                                     Exit Sub
                                 End If
-                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_altered_wells)
-                                fs_fn(fs_cksum_cnt) = ffp_fn(index_altered_wells)
-                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_altered_wells)
+                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_ffp)
+                                fs_fn(fs_cksum_cnt) = ffp_fn(index_ffp)
+                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_ffp)
                                 If md5_skip_flag = -1 Then
                                     fs_cksum_match(fs_cksum_cnt) = 0
                                 Else
@@ -302,17 +302,17 @@ Partial Public Class ShnFlacWavForm
 
 
                             ' Testing a shn or wav file
-                            index1 = InStrRev(ffp_fn(index_altered_wells), "\")
+                            index1 = InStrRev(ffp_fn(index_ffp), "\")
                             If index1 > 1 Then
-                                shn_file_folder = test_curr_folder.Text & "\" & Mid(ffp_fn(index_altered_wells), 1, index1 - 1)
-                                shn_file_fn_only = Mid(ffp_fn(index_altered_wells), index1 + 1, Len(ffp_fn(index_altered_wells)) - index1)
+                                shn_file_folder = test_curr_folder.Text & "\" & Mid(ffp_fn(index_ffp), 1, index1 - 1)
+                                shn_file_fn_only = Mid(ffp_fn(index_ffp), index1 + 1, Len(ffp_fn(index_ffp)) - index1)
                             Else
                                 shn_file_folder = test_curr_folder.Text
-                                shn_file_fn_only = ffp_fn(index_altered_wells)
+                                shn_file_fn_only = ffp_fn(index_ffp)
                             End If
                             Try
                                 If My.Computer.FileSystem.DirectoryExists(shn_file_folder) = False Then
-                                    rpt = rpt & ffp_fn(index_altered_wells) & ": file does not exist" & vbNewLine
+                                    rpt = rpt & ffp_fn(index_ffp) & ": file does not exist" & vbNewLine
                                     md5_skip_flag = 0
                                 Else
 
@@ -334,23 +334,23 @@ Partial Public Class ShnFlacWavForm
                                     ps.Close()
 
                                     Application.DoEvents()
-                                    If Mid(out_data, 1, 32) = ffp_cksum(index_altered_wells) Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": ok" & vbNewLine
+                                    If Mid(out_data, 1, 32) = ffp_cksum(index_ffp) Then
+                                        rpt = rpt & ffp_fn(index_ffp) & ": ok" & vbNewLine
                                         md5_skip_flag = -1
                                     Else
                                         md5_skip_flag = 0
                                         If Len(err_data) > 3 AndAlso LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
+                                            rpt = rpt & ffp_fn(index_ffp) & ": checksum did not match" & vbNewLine
                                         ElseIf InStr(1, err_data, "warning: cannot open non-existent file") > 0 Then
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
+                                            rpt = rpt & ffp_fn(index_ffp) & ": file not found" & vbNewLine
                                         Else
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": " & err_data
+                                            rpt = rpt & ffp_fn(index_ffp) & ": " & err_data
                                         End If
                                     End If
                                 End If
 
                                 For index_fs = 1 To fs_cksum_cnt
-                                    If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                    If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                         If fs_cksum_match(index_fs) = 0 Then
                                             Exit For
                                         End If
@@ -361,7 +361,7 @@ Partial Public Class ShnFlacWavForm
                                     End If
                                 Next
 
-                                If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                     Continue For
                                 End If
 
@@ -370,9 +370,9 @@ Partial Public Class ShnFlacWavForm
                                     set_error("folder has too many ffp checksums in it")
                                     Exit Sub
                                 End If
-                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_altered_wells)
-                                fs_fn(fs_cksum_cnt) = ffp_fn(index_altered_wells)
-                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_altered_wells)
+                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_ffp)
+                                fs_fn(fs_cksum_cnt) = ffp_fn(index_ffp)
+                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_ffp)
                                 If md5_skip_flag = -1 Then
                                     fs_cksum_match(fs_cksum_cnt) = 0
                                 Else
@@ -420,9 +420,9 @@ Partial Public Class ShnFlacWavForm
                 Next
 
                 Try
-                    Using sw_ffp_file As StreamReader = New StreamReader(fils(index4))
-                    Do While sw_ffp_file.EndOfStream = False
-                        line_data = sw_ffp_file.ReadLine
+                    Using sr_ffp_file As StreamReader = New StreamReader(fils(index4))
+                    Do While sr_ffp_file.EndOfStream = False
+                        line_data = sr_ffp_file.ReadLine
                         'ffp_mycs_in_ffp_flag is set to f or s if this line was generated before --flac-mycs was implemented
                         parse_line(line_data, ffp_md5, ffp_line_fn, ffp_mycs_in_ffp_flag)
                         If ffp_md5 > "" And (ffp_mycs_in_ffp_flag = "f" Or ffp_mycs_in_ffp_flag = "s") Then
@@ -450,21 +450,21 @@ Partial Public Class ShnFlacWavForm
                 Application.DoEvents()
                 add_header_to_rpt(rpt, fils(index4) & " -- for ffp/st5")
 
-                For index_altered_wells = 1 To ffp_cksum_cnt
+                For index_ffp = 1 To ffp_cksum_cnt
                     If test_cancel.Text = "Canceled" Or err_list_test > "" Then
                         Exit Sub
                     End If
                     For index_fs = 1 To fs_cksum_cnt
-                        If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                        If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                             Exit For
                         End If
                     Next
-                    If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) And fs_cksum_match(index_fs) = 0 Then
-                        rpt = rpt & ffp_fn(index_altered_wells) & ": skipped" & vbNewLine
+                    If ffp_cksum(index_ffp) = fs_cksum(index_fs) And fs_cksum_match(index_fs) = 0 Then
+                        rpt = rpt & ffp_fn(index_ffp) & ": skipped" & vbNewLine
                         Continue For
                     End If
 
-                    file_ext = get_file_extension(ffp_fn(index_altered_wells))
+                    file_ext = get_file_extension(ffp_fn(index_ffp))
                     Select Case file_ext
                         Case "flac"
                             Try
@@ -476,7 +476,7 @@ Partial Public Class ShnFlacWavForm
                                 ps.StartInfo.RedirectStandardError = True
                                 ps.StartInfo.FileName = work_folder & "\metaflac.exe"
                                 ps.StartInfo.WorkingDirectory = test_curr_folder.Text
-                                ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_altered_wells), """", "") & qt & " --show-md5sum"
+                                ps.StartInfo.Arguments = qt & Replace(ffp_fn(index_ffp), """", "") & qt & " --show-md5sum"
                                 ps.Start()
                                 Dim out_data As String = ps.StandardOutput.ReadToEnd
                                 Dim err_data As String = ps.StandardError.ReadToEnd
@@ -485,21 +485,21 @@ Partial Public Class ShnFlacWavForm
 
                                 Application.DoEvents()
                                 'check result of the flac command
-                                If Mid(out_data, 1, 32) = ffp_cksum(index_altered_wells) Then
-                                    rpt = rpt & ffp_fn(index_altered_wells) & ": ok" & vbNewLine
+                                If Mid(out_data, 1, 32) = ffp_cksum(index_ffp) Then
+                                    rpt = rpt & ffp_fn(index_ffp) & ": ok" & vbNewLine
                                     md5_skip_flag = -1
                                 Else
                                     md5_skip_flag = 0
                                     If err_data = "" Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": checksum did not match" & vbNewLine
                                     ElseIf InStr(1, err_data, "ERROR_OPENING_FILE") > 0 Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": file not found" & vbNewLine
                                     Else
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": " & err_data & vbNewLine
+                                        rpt = rpt & ffp_fn(index_ffp) & ": " & err_data & vbNewLine
                                     End If
                                 End If
 
-                                If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                     If md5_skip_flag = -1 Then
                                         fs_cksum_match(index_fs) = 0
                                     End If
@@ -510,9 +510,9 @@ Partial Public Class ShnFlacWavForm
                                     set_error("folder has too many ffp checksums in it")
                                     Exit Sub
                                 End If
-                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_altered_wells)
-                                fs_fn(fs_cksum_cnt) = ffp_fn(index_altered_wells)
-                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_altered_wells)
+                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_ffp)
+                                fs_fn(fs_cksum_cnt) = ffp_fn(index_ffp)
+                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_ffp)
                                 If md5_skip_flag = -1 Then
                                     fs_cksum_match(fs_cksum_cnt) = 0
                                 Else
@@ -526,17 +526,17 @@ Partial Public Class ShnFlacWavForm
                             'Check shn or wav
                         Case "wav", "shn"
                             ' Testing a shn or wav file
-                            index1 = InStrRev(ffp_fn(index_altered_wells), "\")
+                            index1 = InStrRev(ffp_fn(index_ffp), "\")
                             If index1 > 1 Then
-                                shn_file_folder = test_curr_folder.Text & "\" & Mid(ffp_fn(index_altered_wells), 1, index1 - 1)
-                                shn_file_fn_only = Mid(ffp_fn(index_altered_wells), index1 + 1, Len(ffp_fn(index_altered_wells)) - index1)
+                                shn_file_folder = test_curr_folder.Text & "\" & Mid(ffp_fn(index_ffp), 1, index1 - 1)
+                                shn_file_fn_only = Mid(ffp_fn(index_ffp), index1 + 1, Len(ffp_fn(index_ffp)) - index1)
                             Else
                                 shn_file_folder = test_curr_folder.Text
-                                shn_file_fn_only = ffp_fn(index_altered_wells)
+                                shn_file_fn_only = ffp_fn(index_ffp)
                             End If
                             Try
                                 If My.Computer.FileSystem.DirectoryExists(shn_file_folder) = False Then
-                                    rpt = rpt & ffp_fn(index_altered_wells) & ": file does not exist" & vbNewLine
+                                    rpt = rpt & ffp_fn(index_ffp) & ": file does not exist" & vbNewLine
                                     md5_skip_flag = 0
 
                                 Else
@@ -558,23 +558,23 @@ Partial Public Class ShnFlacWavForm
                                     ps.Close()
 
                                     Application.DoEvents()
-                                    If Mid(out_data, 1, 32) = ffp_cksum(index_altered_wells) Then
-                                        rpt = rpt & ffp_fn(index_altered_wells) & ": ok" & vbNewLine
+                                    If Mid(out_data, 1, 32) = ffp_cksum(index_ffp) Then
+                                        rpt = rpt & ffp_fn(index_ffp) & ": ok" & vbNewLine
                                         md5_skip_flag = -1
                                     Else
                                         md5_skip_flag = 0
                                         If Len(err_data) > 3 AndAlso LCase(Mid(err_data, Len(err_data) - 3, 2)) = "ok" Then
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": checksum did not match" & vbNewLine
+                                            rpt = rpt & ffp_fn(index_ffp) & ": checksum did not match" & vbNewLine
                                         ElseIf InStr(1, err_data, "warning: cannot open non-existent file") > 0 Then
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": file not found" & vbNewLine
+                                            rpt = rpt & ffp_fn(index_ffp) & ": file not found" & vbNewLine
                                         Else
-                                            rpt = rpt & ffp_fn(index_altered_wells) & ": " & err_data
+                                            rpt = rpt & ffp_fn(index_ffp) & ": " & err_data
                                         End If
                                     End If
                                 End If
 
                                 For index_fs = 1 To fs_cksum_cnt
-                                    If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                    If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                         If fs_cksum_match(index_fs) = 0 Then
                                             Exit For
                                         End If
@@ -585,7 +585,7 @@ Partial Public Class ShnFlacWavForm
                                     End If
                                 Next
 
-                                If ffp_cksum(index_altered_wells) = fs_cksum(index_fs) Then
+                                If ffp_cksum(index_ffp) = fs_cksum(index_fs) Then
                                     Continue For
                                 End If
 
@@ -594,9 +594,9 @@ Partial Public Class ShnFlacWavForm
                                     set_error("folder has too many ffp checksums in it")
                                     Exit Sub
                                 End If
-                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_altered_wells)
-                                fs_fn(fs_cksum_cnt) = ffp_fn(index_altered_wells)
-                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_altered_wells)
+                                fs_cksum(fs_cksum_cnt) = ffp_cksum(index_ffp)
+                                fs_fn(fs_cksum_cnt) = ffp_fn(index_ffp)
+                                fs_ffp_mycs_in_ffp(fs_cksum_cnt) = ffp_ffp_mycs_in_ffp(index_ffp)
                                 If md5_skip_flag = -1 Then
                                     fs_cksum_match(fs_cksum_cnt) = 0
                                 Else

@@ -341,7 +341,7 @@ Partial Public Class ShnFlacWavForm
     End Function
     Public Sub test_file_flac(ByRef rpt As String, ByVal fld As String)
         Dim f_sts As String
-        Dim FilePath As String
+        Dim file_ext As String
         Dim lp1 As Int32
         Dim line1 As String
 
@@ -354,9 +354,9 @@ Partial Public Class ShnFlacWavForm
 
             Application.DoEvents()
 
-            FilePath = get_file_extension(fils(lp1))
+            file_ext = get_file_extension(fils(lp1))
 
-            Select Case FilePath
+            Select Case file_ext
                 Case "flac"
                     test_flac_flac_cnt = test_flac_flac_cnt + 1
                     test_curr_folder.Text = get_parent_folder(fils(lp1))
@@ -411,7 +411,7 @@ Partial Public Class ShnFlacWavForm
     Public Sub test_file_shn(ByRef rpt As String, ByVal fld As String)
         Dim f_sts As String
         Dim f_rpt As String
-        Dim FilePath As String
+        Dim file_ext As String
         Dim lp1 As Int32
 
         Call add_header_to_rpt(rpt, "shn file test")
@@ -422,9 +422,9 @@ Partial Public Class ShnFlacWavForm
 
             Application.DoEvents()
 
-            FilePath = get_file_extension(fils(lp1))
+            file_ext = get_file_extension(fils(lp1))
 
-            Select Case FilePath
+            Select Case file_ext
                 Case "shn"
                     test_shn_shn_cnt = test_shn_shn_cnt + 1
                     test_curr_folder.Text = get_parent_folder(fils(lp1))

@@ -34,7 +34,7 @@ Partial Public Class ShnFlacWavForm
         Dim lines1, lines2 As Integer
         Dim music_file_cnt As Integer
         Dim sub_rpt As String
-        Dim chk_md5_key(), chk_md5_status(), chk_md5_mode() As String
+        Dim chk_md5_key(), chk_md5_name(), chk_md5_mode() As String
         Dim music_md5_key() As String
         Dim music_filename() As String
         Dim music_md5_mode() As String
@@ -55,7 +55,7 @@ Partial Public Class ShnFlacWavForm
         ReDim music_filename(1000)
         ReDim music_md5_mode(1000)
         ReDim chk_md5_key(1000)
-        ReDim chk_md5_status(1000)
+        ReDim chk_md5_name(1000)
         ReDim chk_md5_mode(1000)
 
         ' test all music md5 checksums
@@ -89,7 +89,7 @@ Partial Public Class ShnFlacWavForm
 
                         ' create the chasum array to store the checksums in
                         ReDim chk_md5_key(1000)
-                        ReDim chk_md5_status(1000)
+                        ReDim chk_md5_name(1000)
                         ReDim chk_md5_mode(1000)
 
                         ' read the file into the array
@@ -108,9 +108,7 @@ Partial Public Class ShnFlacWavForm
                                         Exit Sub
                                     End If
                                     chk_md5_key(chk_file_cnt) = md5_key
-                                    ' chk_md5_status holds the listed file name or relative path,
-                                    ' not a status.
-                                    chk_md5_status(chk_file_cnt) = md5_name
+                                    chk_md5_name(chk_file_cnt) = md5_name
                                     chk_md5_mode(chk_file_cnt) = md5_mode
                                 End If
                             Loop
@@ -140,36 +138,36 @@ Partial Public Class ShnFlacWavForm
                             ' reported as skipped rather than hashed again. A file that failed
                             ' before is retried.
                             If chk_md5_key(lines2) = music_md5_key(lines1) And music_stat(lines1) = False Then
-                                rpt &= chk_md5_status(lines2) & ": " & "skipped" & vbCrLf
+                                rpt &= chk_md5_name(lines2) & ": " & "skipped" & vbCrLf
                                 Continue For
                             End If
 
                             ' get the full path and filename for the music file
-                            slash_loc = InStrRev(chk_md5_status(lines2), "\")
+                            slash_loc = InStrRev(chk_md5_name(lines2), "\")
                             ' A backslash that is not the first character means the listed name
                             ' has a subfolder. For example, "CD1\t01.flac" gives folder
                             ' current\CD1 and file t01.flac. A name starting with "\" is treated
                             ' as having no subfolder.
                             If slash_loc > 1 Then
-                                file_folder = test_curr_folder.Text & "\" & Mid(chk_md5_status(lines2), 1, slash_loc - 1)
-                                file_only = Mid(chk_md5_status(lines2), slash_loc + 1, Len(chk_md5_status(lines2)) - slash_loc)
+                                file_folder = test_curr_folder.Text & "\" & Mid(chk_md5_name(lines2), 1, slash_loc - 1)
+                                file_only = Mid(chk_md5_name(lines2), slash_loc + 1, Len(chk_md5_name(lines2)) - slash_loc)
                             Else
                                 file_folder = test_curr_folder.Text
-                                file_only = chk_md5_status(lines2)
+                                file_only = chk_md5_name(lines2)
                             End If
 
                             ' check if file exists
                             Try
                                 ' Only the folder's existence is checked here.
                                 If My.Computer.FileSystem.DirectoryExists(file_folder) = False Then
-                                    rpt &= chk_md5_status(lines2) & ": " & "file does not exist" & vbCrLf
+                                    rpt &= chk_md5_name(lines2) & ": " & "file does not exist" & vbCrLf
                                     chk_sts = False
                                 Else
                                     test_curr_file.Text = efn & " - " & file_only
                                     Application.DoEvents()
 
                                     ' create the current md5
-                                    act_md5 = md5_calc(test_curr_folder.Text & "\" & chk_md5_status(lines2), sub_rpt)
+                                    act_md5 = md5_calc(test_curr_folder.Text & "\" & chk_md5_name(lines2), sub_rpt)
                                     ' Make sure there arn't any errors
                                     If sub_rpt > "" Then
                                         ' The 20 characters are exactly "The file is too long".
@@ -201,28 +199,28 @@ Partial Public Class ShnFlacWavForm
                                             ' digest. Any name the tool prints after the digest is
                                             ' ignored.
                                             If Mid(StandardOut, 1, 32) = chk_md5_key(lines2) Then
-                                                rpt &= chk_md5_status(lines2) & ": " & "ok" & vbCrLf
+                                                rpt &= chk_md5_name(lines2) & ": " & "ok" & vbCrLf
                                                 chk_sts = True
                                             Else
                                                 chk_sts = False
                                                 If StandardError = "" Then
-                                                    rpt &= chk_md5_status(lines2) & ": " & "checksum did not match" & vbCrLf
+                                                    rpt &= chk_md5_name(lines2) & ": " & "checksum did not match" & vbCrLf
                                                 Else
                                                     ' The tool's path is removed from its error text so
                                                     ' the report line shows only the message.
                                                     StandardError = LTrim(RTrim(Replace(StandardError, work_folder & "\md5sum.exe", "")))
-                                                    rpt &= chk_md5_status(lines2) & ": " & StandardError
+                                                    rpt &= chk_md5_name(lines2) & ": " & StandardError
                                                 End If
                                             End If
                                         Else
-                                            rpt &= chk_md5_status(lines2) & ": " & sub_rpt & vbCrLf
+                                            rpt &= chk_md5_name(lines2) & ": " & sub_rpt & vbCrLf
                                             chk_sts = False
                                         End If
                                     ElseIf act_md5 = chk_md5_key(lines2) Then
-                                        rpt &= chk_md5_status(lines2) & ": " & "ok" & vbCrLf
+                                        rpt &= chk_md5_name(lines2) & ": " & "ok" & vbCrLf
                                         chk_sts = True
                                     Else
-                                        rpt &= chk_md5_status(lines2) & ": " & "checksum did not match" & vbCrLf
+                                        rpt &= chk_md5_name(lines2) & ": " & "checksum did not match" & vbCrLf
                                         chk_sts = False
                                     End If
                                 End If
@@ -246,7 +244,7 @@ Partial Public Class ShnFlacWavForm
                                     Exit Sub
                                 End If
                                 music_md5_key(music_file_cnt) = chk_md5_key(lines2)
-                                music_filename(music_file_cnt) = chk_md5_status(lines2)
+                                music_filename(music_file_cnt) = chk_md5_name(lines2)
                                 music_md5_mode(music_file_cnt) = chk_md5_mode(lines2)
                                 ' music_stat is True when the file failed or was missing and False
                                 ' when it verified, which is the reverse of chk_sts.
@@ -284,7 +282,7 @@ Partial Public Class ShnFlacWavForm
 
                             ' create the chasum array to store the checksums in
                             ReDim chk_md5_key(1000)
-                            ReDim chk_md5_status(1000)
+                            ReDim chk_md5_name(1000)
                             ReDim chk_md5_mode(1000)
 
                             ' read the file into the array
@@ -320,7 +318,7 @@ stop_lookup_loop:
                                             Exit Sub
                                         End If
                                         chk_md5_key(chk_file_cnt) = md5_key
-                                        chk_md5_status(chk_file_cnt) = md5_name
+                                        chk_md5_name(chk_file_cnt) = md5_name
                                         chk_md5_mode(chk_file_cnt) = md5_mode
                                     End If
                                 Loop
@@ -346,31 +344,31 @@ stop_lookup_loop:
                                     End If
                                 Next
                                 If chk_md5_key(lines2) = music_md5_key(lines1) And music_stat(lines1) = False Then
-                                    rpt &= chk_md5_status(lines2) & ": " & "skipped" & vbCrLf
+                                    rpt &= chk_md5_name(lines2) & ": " & "skipped" & vbCrLf
                                     Continue For
                                 End If
 
                                 ' get the full path and filename for the music file
-                                slash_loc = InStrRev(chk_md5_status(lines2), "\")
+                                slash_loc = InStrRev(chk_md5_name(lines2), "\")
                                 If slash_loc > 1 Then
-                                    file_folder = test_curr_folder.Text & "\" & Mid(chk_md5_status(lines2), 1, slash_loc - 1)
-                                    file_only = Mid(chk_md5_status(lines2), slash_loc + 1, Len(chk_md5_status(lines2)) - slash_loc)
+                                    file_folder = test_curr_folder.Text & "\" & Mid(chk_md5_name(lines2), 1, slash_loc - 1)
+                                    file_only = Mid(chk_md5_name(lines2), slash_loc + 1, Len(chk_md5_name(lines2)) - slash_loc)
                                 Else
                                     file_folder = test_curr_folder.Text
-                                    file_only = chk_md5_status(lines2)
+                                    file_only = chk_md5_name(lines2)
                                 End If
 
                                 ' check if file exists
                                 Try
                                     If My.Computer.FileSystem.DirectoryExists(file_folder) = False Then
-                                        rpt &= chk_md5_status(lines2) & ": " & "file does not exist" & vbCrLf
+                                        rpt &= chk_md5_name(lines2) & ": " & "file does not exist" & vbCrLf
                                         chk_sts = False
                                     Else
                                         test_curr_file.Text = efn & " - " & file_only
                                         Application.DoEvents()
 
                                         ' create the current md5
-                                        act_md5 = md5_calc(test_curr_folder.Text & "\" & chk_md5_status(lines2), sub_rpt)
+                                        act_md5 = md5_calc(test_curr_folder.Text & "\" & chk_md5_name(lines2), sub_rpt)
                                         ' Make sure there arn't any errors
                                         If sub_rpt > "" Then
                                             If Mid(sub_rpt, 1, 20) = "The file is too long" Then
@@ -391,26 +389,26 @@ stop_lookup_loop:
                                                 myProcess.Close()
 
                                                 If Mid(StandardOut, 1, 32) = chk_md5_key(lines2) Then
-                                                    rpt &= chk_md5_status(lines2) & ": " & "ok" & vbCrLf
+                                                    rpt &= chk_md5_name(lines2) & ": " & "ok" & vbCrLf
                                                     chk_sts = True
                                                 Else
                                                     chk_sts = False
                                                     If StandardError = "" Then
-                                                        rpt &= chk_md5_status(lines2) & ": " & "checksum did not match" & vbCrLf
+                                                        rpt &= chk_md5_name(lines2) & ": " & "checksum did not match" & vbCrLf
                                                     Else
                                                         StandardError = LTrim(RTrim(Replace(StandardError, work_folder & "\md5sum.exe", "")))
-                                                        rpt &= chk_md5_status(lines2) & ": " & StandardError
+                                                        rpt &= chk_md5_name(lines2) & ": " & StandardError
                                                     End If
                                                 End If
                                             Else
                                                 chk_sts = False
-                                                rpt &= chk_md5_status(lines2) & ": " & sub_rpt & vbCrLf
+                                                rpt &= chk_md5_name(lines2) & ": " & sub_rpt & vbCrLf
                                             End If
                                         ElseIf act_md5 = chk_md5_key(lines2) Then
-                                            rpt &= chk_md5_status(lines2) & ": " & "ok" & vbCrLf
+                                            rpt &= chk_md5_name(lines2) & ": " & "ok" & vbCrLf
                                             chk_sts = True
                                         Else
-                                            rpt &= chk_md5_status(lines2) & ": " & "checksum did not match" & vbCrLf
+                                            rpt &= chk_md5_name(lines2) & ": " & "checksum did not match" & vbCrLf
                                             chk_sts = False
                                         End If
                                     End If
@@ -427,7 +425,7 @@ stop_lookup_loop:
                                         Exit Sub
                                     End If
                                     music_md5_key(music_file_cnt) = chk_md5_key(lines2)
-                                    music_filename(music_file_cnt) = chk_md5_status(lines2)
+                                    music_filename(music_file_cnt) = chk_md5_name(lines2)
                                     music_md5_mode(music_file_cnt) = chk_md5_mode(lines2)
                                     If chk_sts = True Then
                                         music_stat(music_file_cnt) = False

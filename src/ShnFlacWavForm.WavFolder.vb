@@ -12,7 +12,7 @@ Partial Public Class ShnFlacWavForm
 
         Dim dgf, idx As Integer
 
-        Dim wfld, wfld_to, wfld_use, drive_in, works As String
+        Dim wfld, wfld_to, wfld_use, drive_in, spec_rpt As String
 
         Dim dgf_do, spec_do As Integer
 
@@ -20,7 +20,7 @@ Partial Public Class ShnFlacWavForm
         dgf_do = -1
         idx = 0
         dgf = 0
-        works = ""
+        spec_rpt = ""
         drive_in = ""
         wfld = ""
         wfld_to = ""
@@ -188,9 +188,9 @@ Partial Public Class ShnFlacWavForm
         Application.DoEvents()
 
         If spec_do = -1 Then
-            gen_folder(j, works, -1)
+            gen_folder(j, spec_rpt, -1)
             wav_spec_cnt = wav_spec_cnt + 1
-            rpt = rpt & works
+            rpt = rpt & spec_rpt
         End If
 
         ' Recorded before wav_folder_dgf_process runs, which may rely on knowing the current row.
@@ -257,7 +257,7 @@ Partial Public Class ShnFlacWavForm
     Public Sub wav_add_fil_to_tbl(ByVal fil As String _
                  , ByVal mode As String)
 
-        Dim rt As String
+        Dim ext As String
 
         ' At exactly 1000, the counter is bumped to 1001 so the overflow message is raised once;
         ' every later call leaves through the >= 1000 check.
@@ -271,9 +271,9 @@ Partial Public Class ShnFlacWavForm
             Exit Sub
         End If
 
-        rt = get_file_extension(fil)
+        ext = get_file_extension(fil)
 
-        Select Case rt
+        Select Case ext
 
             Case "flac"
 
@@ -303,7 +303,7 @@ Partial Public Class ShnFlacWavForm
 
         add_header_to_rpt(rpt, "wav file wav")
 
-        Dim fld_out, rt, optionstr, thru_err As String
+        Dim fil_to, ext, optionstr, fld_to_parent As String
 
         ' A source at a drive root, such as "E:\", ends with its separator, so fld_to gets one too
         ' and the Replaces below keep it between fld_to and the file's path.
@@ -325,9 +325,9 @@ Partial Public Class ShnFlacWavForm
 
             Application.DoEvents()
 
-            rt = get_file_extension(wav_fils(idx))
+            ext = get_file_extension(wav_fils(idx))
 
-            Select Case rt
+            Select Case ext
 
                 Case "flac"
 
@@ -340,14 +340,14 @@ Partial Public Class ShnFlacWavForm
                     ' Drops the four letters "flac" but keeps the dot, so "t01.flac" becomes
                     ' "t01.wav". The Replace then moves it under fld_to, which relies on fld being
                     ' the start of every queued path.
-                    fld_out = Mid(wav_fils(idx), 1, Len(wav_fils(idx)) - 4) & "wav"
-                    fld_out = Replace(fld_out, fld, fld_to)
+                    fil_to = Mid(wav_fils(idx), 1, Len(wav_fils(idx)) - 4) & "wav"
+                    fil_to = Replace(fil_to, fld, fld_to)
 
-                    thru_err = Replace(get_parent_folder(wav_fils(idx)), fld, fld_to)
+                    fld_to_parent = Replace(get_parent_folder(wav_fils(idx)), fld, fld_to)
 
-                    If Not FileIO.FileSystem.DirectoryExists(thru_err) Then
+                    If Not FileIO.FileSystem.DirectoryExists(fld_to_parent) Then
                         Try
-                            FileIO.FileSystem.CreateDirectory(thru_err)
+                            FileIO.FileSystem.CreateDirectory(fld_to_parent)
                         Catch ex As System.Exception
                             set_error_wav("error: " & ex.Message)
                         End Try
@@ -355,8 +355,8 @@ Partial Public Class ShnFlacWavForm
 
                     ' An existing WAV is never overwritten; it is reported and counted as an error
                     ' instead.
-                    If FileIO.FileSystem.FileExists(fld_out) Then
-                        rpt = rpt & wav_curr_file.Text & ": OUTPUT FILE EXISTS: " & fld_out & vbNewLine
+                    If FileIO.FileSystem.FileExists(fil_to) Then
+                        rpt = rpt & wav_curr_file.Text & ": OUTPUT FILE EXISTS: " & fil_to & vbNewLine
                         wav_wav_err_cnt = wav_wav_err_cnt + 1
                     Else
                         Try
@@ -370,7 +370,7 @@ Partial Public Class ShnFlacWavForm
                             Proc.StartInfo.WorkingDirectory = wav_curr_folder.Text
                             ' The "--" ends flac's options, so an input name starting with "-" is
                             ' still taken as a file.
-                            Proc.StartInfo.Arguments = optionstr & qt & fld_out & qt & " -- " & qt & wav_fils(idx) & qt
+                            Proc.StartInfo.Arguments = optionstr & qt & fil_to & qt & " -- " & qt & wav_fils(idx) & qt
                             Proc.Start()
                             ' Both streams are read to their end before WaitForExit, so the report
                             ' sees the tool's full output.
@@ -382,25 +382,25 @@ Partial Public Class ShnFlacWavForm
                             If errOutput > "" Then
                                 Dim s_last_ln As String
                                 s_last_ln = get_last_line(errOutput)
-                                Dim done_cnt As Integer
-                                done_cnt = InStr(1, s_last_ln, "done")
-                                Dim ok_warn_cnt As Integer
-                                ok_warn_cnt = InStr(1, errOutput, "WARNING")
-                                Dim ok_error_cnt As Integer
-                                ok_error_cnt = InStr(1, errOutput, "ERROR")
+                                Dim done_pos As Integer
+                                done_pos = InStr(1, s_last_ln, "done")
+                                Dim warn_pos As Integer
+                                warn_pos = InStr(1, errOutput, "WARNING")
+                                Dim err_pos As Integer
+                                err_pos = InStr(1, errOutput, "ERROR")
                                 ' flac reports progress on stderr, so text there is normal. ERROR
                                 ' outranks WARNING, which outranks "done" on the last line. Any
                                 ' other text counts as a failure.
-                                If ok_error_cnt > 0 Then
+                                If err_pos > 0 Then
                                     wav_wav_err_cnt = wav_wav_err_cnt + 1
                                     ' Takes the text from the keyword to the end, minus the final
                                     ' two characters. CR and LF become " - " so the entry stays on
                                     ' one report line.
-                                    rpt = rpt & wav_curr_file.Text & ": " & Replace(Replace(Mid(errOutput, ok_error_cnt, Len(errOutput) - ok_error_cnt - 1), vbCr, " - "), vbLf, " - ") & vbNewLine
-                                ElseIf ok_warn_cnt > 0 Then
+                                    rpt = rpt & wav_curr_file.Text & ": " & Replace(Replace(Mid(errOutput, err_pos, Len(errOutput) - err_pos - 1), vbCr, " - "), vbLf, " - ") & vbNewLine
+                                ElseIf warn_pos > 0 Then
                                     wav_wav_err_cnt = wav_wav_err_cnt + 1
-                                    rpt = rpt & wav_curr_file.Text & ": " & Replace(Replace(Mid(errOutput, ok_warn_cnt, Len(errOutput) - ok_warn_cnt - 1), vbCr, " - "), vbLf, " - ") & vbNewLine
-                                ElseIf done_cnt > 0 Then
+                                    rpt = rpt & wav_curr_file.Text & ": " & Replace(Replace(Mid(errOutput, warn_pos, Len(errOutput) - warn_pos - 1), vbCr, " - "), vbLf, " - ") & vbNewLine
+                                ElseIf done_pos > 0 Then
                                     rpt = rpt & RTrim(s_last_ln) & " - ok" & vbNewLine
                                 Else
                                     wav_wav_err_cnt = wav_wav_err_cnt + 1
@@ -431,21 +431,21 @@ Partial Public Class ShnFlacWavForm
 
                     ' Drops the three letters "shn" but keeps the dot, so "t01.shn" becomes
                     ' "t01.wav".
-                    fld_out = Mid(wav_fils(idx), 1, Len(wav_fils(idx)) - 3) & "wav"
-                    fld_out = Replace(fld_out, fld, fld_to)
+                    fil_to = Mid(wav_fils(idx), 1, Len(wav_fils(idx)) - 3) & "wav"
+                    fil_to = Replace(fil_to, fld, fld_to)
 
-                    thru_err = Replace(get_parent_folder(wav_fils(idx)), fld, fld_to)
+                    fld_to_parent = Replace(get_parent_folder(wav_fils(idx)), fld, fld_to)
 
-                    If Not FileIO.FileSystem.DirectoryExists(thru_err) Then
+                    If Not FileIO.FileSystem.DirectoryExists(fld_to_parent) Then
                         Try
-                            FileIO.FileSystem.CreateDirectory(thru_err)
+                            FileIO.FileSystem.CreateDirectory(fld_to_parent)
                         Catch ex As System.Exception
                             set_error_wav("error: " & ex.Message)
                         End Try
                     End If
 
-                    If FileIO.FileSystem.FileExists(fld_out) Then
-                        rpt = rpt & wav_curr_file.Text & ": OUTPUT FILE EXISTS: " & fld_out & vbNewLine
+                    If FileIO.FileSystem.FileExists(fil_to) Then
+                        rpt = rpt & wav_curr_file.Text & ": OUTPUT FILE EXISTS: " & fil_to & vbNewLine
                         wav_wav_err_cnt = wav_wav_err_cnt + 1
                     Else
                         Try
@@ -460,7 +460,7 @@ Partial Public Class ShnFlacWavForm
                             ' The -x option makes shorten decompress, taking the input path first
                             ' and then the output path.
                             Proc.StartInfo.Arguments = " -x  " & qt & wav_fils(idx) & qt & _
-                                          " " & qt & fld_out & qt
+                                          " " & qt & fil_to & qt
                             Proc.Start()
                             Dim errOutput = Proc.StandardError.ReadToEnd
                             Dim stdOutput = Proc.StandardOutput.ReadToEnd
@@ -522,12 +522,12 @@ Partial Public Class ShnFlacWavForm
 
     Private Sub CopySelectedTestGridRowsToWavGridToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopySelectedTestGridRowsToWavGridToolStripMenuItem.Click
 
-        Dim columns, col_val As Integer
+        Dim row, cnt As Integer
 
         Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
 
-        columns = 0
-        col_val = 0
+        row = 0
+        cnt = 0
 
         adding_to = ""
         data_item_hold = ""
@@ -540,18 +540,18 @@ Partial Public Class ShnFlacWavForm
 
         ' Cells(0) is the selection checkbox. Each ticked row's folder is appended to the wav
         ' grid.
-        For columns = 0 To test_DataGridView.Rows.Count - 1
-            If test_DataGridView.Rows(columns).Cells(0).Value = True Then
+        For row = 0 To test_DataGridView.Rows.Count - 1
+            If test_DataGridView.Rows(row).Cells(0).Value = True Then
 
-                wav_row_add(test_DataGridView.Rows(columns).Cells("test_dgv_folder").Value, "")
-                col_val = col_val + 1
+                wav_row_add(test_DataGridView.Rows(row).Cells("test_dgv_folder").Value, "")
+                cnt = cnt + 1
 
             End If
         Next
 
         ' Sorting and duplicate removal run only if something was added, so rows already in the
         ' wav grid are not doubled.
-        If col_val > 0 Then
+        If cnt > 0 Then
             sort_wav_dgv_remove_dups()
         End If
 
@@ -560,12 +560,12 @@ Partial Public Class ShnFlacWavForm
 
     Private Sub CopySelectedTestGridRowsToGenGridToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopySelectedTestGridRowsToGenGridToolStripMenuItem.Click
 
-        Dim columns, col_val As Integer
+        Dim row, cnt As Integer
 
         Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
 
-        columns = 0
-        col_val = 0
+        row = 0
+        cnt = 0
 
         adding_to = ""
         data_item_hold = ""
@@ -574,18 +574,18 @@ Partial Public Class ShnFlacWavForm
 
         test_clear_sel.Focus()
 
-        For columns = 0 To test_DataGridView.Rows.Count - 1
-            If test_DataGridView.Rows(columns).Cells(0).Value = True Then
+        For row = 0 To test_DataGridView.Rows.Count - 1
+            If test_DataGridView.Rows(row).Cells(0).Value = True Then
 
-                gen_row_add(test_DataGridView.Rows(columns).Cells("test_dgv_folder").Value, "")
-                col_val = col_val + 1
+                gen_row_add(test_DataGridView.Rows(row).Cells("test_dgv_folder").Value, "")
+                cnt = cnt + 1
 
             End If
         Next
 
         ' Same rule for the gen grid: rows are sorted and duplicates removed only when at least
         ' one row was copied.
-        If col_val > 0 Then
+        If cnt > 0 Then
             sort_gen_dgv_remove_dups()
         End If
 
@@ -649,12 +649,12 @@ Partial Public Class ShnFlacWavForm
 
     Private Sub gen_CopySelectedGenGridRowstoWavGridToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gen_CopySelectedGenGridRowstoWavGridToolStripMenuItem.Click
 
-        Dim columns, col_val As Integer
+        Dim row, cnt As Integer
 
         Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
 
-        columns = 0
-        col_val = 0
+        row = 0
+        cnt = 0
 
         adding_to = ""
         data_item_hold = ""
@@ -663,16 +663,16 @@ Partial Public Class ShnFlacWavForm
 
         gen_clear_sel.Focus()
 
-        For columns = 0 To gen_DataGridView.Rows.Count - 1
-            If gen_DataGridView.Rows(columns).Cells(0).Value = True Then
+        For row = 0 To gen_DataGridView.Rows.Count - 1
+            If gen_DataGridView.Rows(row).Cells(0).Value = True Then
 
-                wav_row_add(gen_DataGridView.Rows(columns).Cells("gen_dgv_from").Value, "")
-                col_val = col_val + 1
+                wav_row_add(gen_DataGridView.Rows(row).Cells("gen_dgv_from").Value, "")
+                cnt = cnt + 1
 
             End If
         Next
 
-        If col_val > 0 Then
+        If cnt > 0 Then
             sort_wav_dgv_remove_dups()
         End If
 

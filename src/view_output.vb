@@ -15,7 +15,7 @@ Public Class view_output
     Public save_grid_foldername_full As String
     Public save_grid_msg As String
 
-    Private Sub view_info_file_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub view_output_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim i As Long = 0
 
@@ -106,7 +106,7 @@ Public Class view_output
 
     End Sub
 
-    Private Sub view_info_file_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub view_output_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
 
         ' SizeChanged can fire during InitializeComponent, before Load. That is why the saved or
         ' current size is captured here for Load to apply.
