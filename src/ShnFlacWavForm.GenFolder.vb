@@ -58,7 +58,7 @@ Partial Public Class ShnFlacWavForm
             make_md5 = 0
             make_st5 = 0
             make_spec = -1
-            from_dir = CStr(wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value)
+            from_dir = wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value
             to_dir = wav_output_folder.Text
         Else
             ' CInt of a checked Boolean gives -1 for True and 0 for False. That is why every make_
@@ -68,7 +68,7 @@ Partial Public Class ShnFlacWavForm
             make_md5 = CInt(gen_set_md5.Checked)
             make_st5 = CInt(gen_set_st5.Checked)
             make_spec = CInt(gen_set_spec.Checked)
-            from_dir = CStr(gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value)
+            from_dir = gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value
             to_dir = gen_output_folder.Text
         End If
         ' Without conversion, flac_dir is the source folder itself, so every later stage scans the
@@ -240,9 +240,9 @@ Partial Public Class ShnFlacWavForm
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text
             ElseIf wav_mode = -1 Then
-                from_dir = CType(wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value, String)
+                from_dir = wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value
             Else
-                from_dir = CType(gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value, String)
+                from_dir = gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value
             End If
 
             ' gather files
@@ -380,9 +380,9 @@ Partial Public Class ShnFlacWavForm
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text
             ElseIf wav_mode = -1 Then
-                from_dir = CType(wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value, String)
+                from_dir = wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value
             Else
-                from_dir = CType(gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value, String)
+                from_dir = gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value
             End If
             ' gather files
             If gen_cancel.Text = "Canceled" Then
@@ -536,9 +536,9 @@ Partial Public Class ShnFlacWavForm
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text
             ElseIf wav_mode = -1 Then
-                from_dir = CType(wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value, String)
+                from_dir = wav_DataGridView.Rows(j).Cells("wav_dgv_from").Value
             Else
-                from_dir = CType(gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value, String)
+                from_dir = gen_DataGridView.Rows(j).Cells("gen_dgv_from").Value
             End If
 
             If gen_cancel.Text = "Canceled" Then
@@ -664,7 +664,7 @@ Partial Public Class ShnFlacWavForm
         ' In wav mode only the spectrum column is written, and rpt is not placed in the grid.
         If wav_mode = -1 Then
             ' handle wav spec tab
-            wav_DataGridView.Rows(j).Cells("wav_dgv_spec_cnt").Value = CObj(fmt_test_cell(gen_spec_cnt, gen_spec_err_cnt))
+            wav_DataGridView.Rows(j).Cells("wav_dgv_spec_cnt").Value = fmt_test_cell(gen_spec_cnt, gen_spec_err_cnt)
             ' gen_tot_err_cnt counts failing columns, not files. A folder with both flac and md5
             ' errors adds 2.
             If gen_spec_err_cnt > 0 Then
@@ -675,12 +675,12 @@ Partial Public Class ShnFlacWavForm
             End If
         Else
             ' done at this time, insert to general grid
-            gen_DataGridView.Rows(j).Cells("gen_dgv_flac_cnt").Value = CObj(fmt_test_cell(gen_flac_cnt, gen_flac_err_cnt))
-            gen_DataGridView.Rows(j).Cells("gen_dgv_ffp_cnt").Value = CObj(fmt_test_cell(gen_ffp_cnt, gen_ffp_err_cnt))
-            gen_DataGridView.Rows(j).Cells("gen_dgv_md5_cnt").Value = CObj(fmt_test_cell(gen_md5_cnt, gen_md5_err_cnt))
-            gen_DataGridView.Rows(j).Cells("gen_dgv_st5_cnt").Value = CObj(fmt_test_cell(gen_st5_cnt, gen_st5_err_cnt))
-            gen_DataGridView.Rows(j).Cells("gen_dgv_spec_cnt").Value = CObj(fmt_test_cell(gen_spec_cnt, gen_spec_err_cnt))
-            gen_DataGridView.Rows(j).Cells("gen_dgv_msg").Value = CObj(rpt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_flac_cnt").Value = fmt_test_cell(gen_flac_cnt, gen_flac_err_cnt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_ffp_cnt").Value = fmt_test_cell(gen_ffp_cnt, gen_ffp_err_cnt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_md5_cnt").Value = fmt_test_cell(gen_md5_cnt, gen_md5_err_cnt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_st5_cnt").Value = fmt_test_cell(gen_st5_cnt, gen_st5_err_cnt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_spec_cnt").Value = fmt_test_cell(gen_spec_cnt, gen_spec_err_cnt)
+            gen_DataGridView.Rows(j).Cells("gen_dgv_msg").Value = rpt
             If gen_flac_err_cnt > 0 Then
                 gen_DataGridView.Rows(j).Cells("gen_dgv_flac_cnt").Style.BackColor = Color.PeachPuff
                 gen_tot_err_cnt = gen_tot_err_cnt + 1

@@ -83,7 +83,7 @@ Partial Public Class ShnFlacWavForm
                         set_error_gen("error: " & err_msg_gen)
                         Exit Try
                     End If
-                    w1.Write((sOutput))
+                    w1.Write(sOutput)
                     w1.Close()
 
                 Catch ex As Exception
@@ -189,7 +189,7 @@ Partial Public Class ShnFlacWavForm
                 End If
                 view_output.save_row = e.RowIndex
                 view_output.save_grid_foldername = wav_DataGridView.Rows(e.RowIndex).Cells(1).Value
-                view_output.save_grid_msg = CType(wav_DataGridView.Rows(e.RowIndex).Cells("wav_dgv_msg").Value, String)
+                view_output.save_grid_msg = wav_DataGridView.Rows(e.RowIndex).Cells("wav_dgv_msg").Value
                 view_output.Show()
         End Select
 
@@ -526,7 +526,7 @@ Partial Public Class ShnFlacWavForm
         wav_initial_cncl()
         If sel = 1 Then
             wav_ProgressBar.Maximum = 1
-            s1 = Val(wav_DataGridView.CurrentCell.RowIndex)
+            s1 = wav_DataGridView.CurrentCell.RowIndex
             wav_folder(s1, grid_msg)
             ' A row is marked failed when err_list_wav is non-empty after wav_folder returns; its
             ' message cell gets that text followed by grid_msg.

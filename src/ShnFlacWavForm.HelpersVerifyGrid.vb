@@ -370,7 +370,7 @@ Partial Public Class ShnFlacWavForm
             End If
         End If
         If folderBrowser.ShowDialog = Windows.Forms.DialogResult.OK Then
-            folder = (folderBrowser.SelectedPath)
+            folder = folderBrowser.SelectedPath
             ' The table is filled from index 1. test_timer_dgv adds its folders to the grid on the
             ' next tick.
             last_test_dgv_drop_table = 0
@@ -408,7 +408,7 @@ Partial Public Class ShnFlacWavForm
             End If
         End If
         If folderBrowser.ShowDialog = Windows.Forms.DialogResult.OK Then
-            folder = (folderBrowser.SelectedPath)
+            folder = folderBrowser.SelectedPath
             last_test_dgv_drop_table = 0
             ' A bound of the directory count fits indices 1..count. If an error occurs during the
             ' loop, the subfolders stored so far are kept.

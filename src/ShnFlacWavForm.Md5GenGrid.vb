@@ -7,8 +7,6 @@ Partial Public Class ShnFlacWavForm
 
     Public Sub open_volume(ByVal fld As String)
         ' opens a window with the content of the given folder
-        Dim f As String
-        f = ""
         Try
             ' Process.Start on a folder path opens it in the shell. Any failure is reported rather
             ' than raised.
@@ -498,7 +496,7 @@ Partial Public Class ShnFlacWavForm
             'need to get the selected row; there is only one, user clicked on header when the dgv opened
             ' if a cell is clicked then we need to run that cell
             gen_ProgressBar.Maximum = 1
-            i = (Microsoft.VisualBasic.Val(gen_DataGridView.CurrentCell.RowIndex))
+            i = gen_DataGridView.CurrentCell.RowIndex
             gen_folder(i, val, 0)
 
             ' A nonempty err_list_gen after gen_folder marks the row as failed. The row gets the

@@ -35,9 +35,9 @@ Partial Public Class ShnFlacWavForm
         Dim fld As String           ' folder to open
 
         If gen_DataGridView.CurrentCell Is Nothing Then Exit Sub ' no row to act on
-        Dim r As Integer = Val(gen_DataGridView.CurrentCell.RowIndex)
+        Dim r As Integer = gen_DataGridView.CurrentCell.RowIndex
 
-        fn = CStr(gen_DataGridView.Rows(r).Cells("gen_dgv_from").Value)
+        fn = gen_DataGridView.Rows(r).Cells("gen_dgv_from").Value
         out_folder = gen_output_folder.Text
 
         If gen_set_flac.Checked Then
@@ -58,7 +58,7 @@ Partial Public Class ShnFlacWavForm
     Private Sub wav_OpenfoldernameofcurrentrowinwindowsexplorerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles wav_OpenfoldernameofcurrentrowinwindowsexplorerToolStripMenuItem.Click
 
         If wav_DataGridView.CurrentRow Is Nothing Then Exit Sub ' no row to act on
-        Dim fn As String = CStr(wav_DataGridView.CurrentRow.Cells("wav_dgv_from").Value)
+        Dim fn As String = wav_DataGridView.CurrentRow.Cells("wav_dgv_from").Value
 
         open_volume(fn)
 
@@ -118,7 +118,7 @@ Partial Public Class ShnFlacWavForm
 
         For r As Integer = 0 To wav_DataGridView.Rows.Count - 1
             If wav_DataGridView.Rows(r).Cells(0).Value = True Then
-                gen_row_add(CStr(wav_DataGridView.Rows(r).Cells("wav_dgv_from").Value), "")
+                gen_row_add(wav_DataGridView.Rows(r).Cells("wav_dgv_from").Value, "")
                 cnt += 1
             End If
         Next
@@ -155,9 +155,9 @@ Partial Public Class ShnFlacWavForm
         Dim fld As String           ' folder to open
 
         If wav_DataGridView.CurrentCell Is Nothing Then Exit Sub ' no row to act on
-        Dim r As Integer = Val(wav_DataGridView.CurrentCell.RowIndex)
+        Dim r As Integer = wav_DataGridView.CurrentCell.RowIndex
 
-        fn = CStr(wav_DataGridView.Rows(r).Cells("wav_dgv_from").Value)
+        fn = wav_DataGridView.Rows(r).Cells("wav_dgv_from").Value
         out_folder = wav_output_folder.Text
 
         If right_old(out_folder, 1) = "\" Then
@@ -411,7 +411,7 @@ Partial Public Class ShnFlacWavForm
             fn = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\ShnFlacWav\output\"
         End If
 
-        Return (fn)
+        Return fn
 
     End Function
 

@@ -26,13 +26,13 @@ Partial Public Class ShnFlacWavForm
             ' The text is taken before RemoveAt, because the selection is lost once the item is
             ' removed. The item is reinserted as this string.
             si = setup_ListBox1.SelectedItems(0).ToString
-            setup_ListBox1.Items.RemoveAt(CInt(i))
+            setup_ListBox1.Items.RemoveAt(i)
             ' After RemoveAt the list is one shorter, so inserting at i + 1 puts the item just
             ' below its old neighbour. For example, A,B,C with B selected becomes A,C and then
             ' A,C,B.
-            setup_ListBox1.Items.Insert(CInt(i + 1), si)
+            setup_ListBox1.Items.Insert(i + 1, si)
             ' Reselecting the moved item lets repeated clicks keep moving the same item down.
-            setup_ListBox1.SelectedIndices.Add(CInt(i + 1))
+            setup_ListBox1.SelectedIndices.Add(i + 1)
         ElseIf Radio_to.Checked = True Then
             If setup_listbox3.SelectedItems.Count <> 1 Then
                 MsgBox("need to select one item to move")
@@ -44,9 +44,9 @@ Partial Public Class ShnFlacWavForm
                 Exit Sub
             End If
             si = setup_listbox3.SelectedItems(0).ToString
-            setup_listbox3.Items.RemoveAt(CInt(i))
-            setup_listbox3.Items.Insert(CInt(i + 1), si)
-            setup_listbox3.SelectedIndices.Add(CInt(i + 1))
+            setup_listbox3.Items.RemoveAt(i)
+            setup_listbox3.Items.Insert(i + 1, si)
+            setup_listbox3.SelectedIndices.Add(i + 1)
         Else
             If setup_listbox_gen_to.SelectedItems.Count <> 1 Then
                 MsgBox("need to select one item to move")
@@ -58,9 +58,9 @@ Partial Public Class ShnFlacWavForm
                 Exit Sub
             End If
             si = setup_listbox_gen_to.SelectedItems(0).ToString
-            setup_listbox_gen_to.Items.RemoveAt(CInt(i))
-            setup_listbox_gen_to.Items.Insert(CInt(i + 1), si)
-            setup_listbox_gen_to.SelectedIndices.Add(CInt(i + 1))
+            setup_listbox_gen_to.Items.RemoveAt(i)
+            setup_listbox_gen_to.Items.Insert(i + 1, si)
+            setup_listbox_gen_to.SelectedIndices.Add(i + 1)
 
         End If
     End Sub

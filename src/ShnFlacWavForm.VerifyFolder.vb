@@ -35,7 +35,7 @@ Partial Public Class ShnFlacWavForm
         test_md5_wav_err_cnt = 0
         test_ffp_fs_cnt = 0
         test_ffp_fs_err_cnt = 0
-        Dim s1 As String = CStr(test_DataGridView.Rows(j).Cells("test_dgv_folder").Value)
+        Dim s1 As String = test_DataGridView.Rows(j).Cells("test_dgv_folder").Value
 
         ' Cancellation is signalled only through the cancel button's caption, so every check in
         ' this walk compares against the exact text "Canceled".
@@ -289,7 +289,7 @@ Partial Public Class ShnFlacWavForm
         Else
             test_all = TriState.True
         End If
-        rw = Val(test_DataGridView.CurrentCell.RowIndex)
+        rw = test_DataGridView.CurrentCell.RowIndex
 
         Call test_folder(rw, rpt)
 

@@ -67,7 +67,7 @@ Partial Public Class ShnFlacWavForm
                     Exit Sub
                 End If
 
-                chk_typ = get_file_extension((fils(i)))
+                chk_typ = get_file_extension(fils(i))
                 Select Case chk_typ
                     Case "md5"
                         ' Lists whose names contain "fingerprint" or "ffp" are skipped entirely.
@@ -275,7 +275,7 @@ Partial Public Class ShnFlacWavForm
                     Exit Sub
                 End If
 
-                chk_typ = get_file_extension((fils(i)))
+                chk_typ = get_file_extension(fils(i))
                 Select Case chk_typ
                     Case "txt"
                         If is_mcs_gen_file(fils(i)) = True Then
@@ -294,7 +294,7 @@ Partial Public Class ShnFlacWavForm
                             For lines1 = 1 To music_file_cnt
                                 Select Case music_md5_mode(lines1)
                                     Case "m"
-                                        Select Case get_file_extension(music_filename((lines1)))
+                                        Select Case get_file_extension(music_filename(lines1))
                                             Case "flac", "shn"
                                                 If music_stat(lines1) = False Then
                                                     test_md5_mycs_only = False
@@ -447,7 +447,7 @@ stop_lookup_loop:
 
         ' process md5 file test results
         For lines1 = 1 To music_file_cnt
-            chk_typ = get_file_extension(music_filename((lines1)))
+            chk_typ = get_file_extension(music_filename(lines1))
             Select Case chk_typ
                 Case "flac", "shn"
                     test_md5_fs_cnt += 1

@@ -524,15 +524,8 @@ Partial Public Class ShnFlacWavForm
 
         Dim row, cnt As Integer
 
-        Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
-
         row = 0
         cnt = 0
-
-        adding_to = ""
-        data_item_hold = ""
-        fld_we_want = ""
-        data_item_done = ""
 
         ' Moving focus off the grid commits a checkbox still being edited, so Cells(0) below reads
         ' the value just clicked.
@@ -562,15 +555,8 @@ Partial Public Class ShnFlacWavForm
 
         Dim row, cnt As Integer
 
-        Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
-
         row = 0
         cnt = 0
-
-        adding_to = ""
-        data_item_hold = ""
-        fld_we_want = ""
-        data_item_done = ""
 
         test_clear_sel.Focus()
 
@@ -651,15 +637,8 @@ Partial Public Class ShnFlacWavForm
 
         Dim row, cnt As Integer
 
-        Dim adding_to, data_item_hold, fld_we_want, data_item_done As String
-
         row = 0
         cnt = 0
-
-        adding_to = ""
-        data_item_hold = ""
-        fld_we_want = ""
-        data_item_done = ""
 
         gen_clear_sel.Focus()
 
