@@ -19,7 +19,7 @@ Partial Public Class ShnFlacWavForm
     ''' <summary>
     ''' Holds 1001 names, indices 0 to 1000.
     ''' </summary>
-    Dim fils(1000) As String
+    Dim fils(max_fils) As String
     Dim err_list_test As String = ""
     ''' <summary>
     ''' A single double-quote character.
@@ -32,10 +32,10 @@ Partial Public Class ShnFlacWavForm
     Dim last_wav_dgv_drop_table As Integer = 0
     Dim wav_dgv_drop_table(0)
     Dim last_gen_fils As Integer = 0
-    Dim gen_fils(1000) As String
+    Dim gen_fils(max_gen_fils) As String
     Dim err_list_gen As String = ""
     Dim last_wav_fils As Integer = 0
-    Dim wav_fils(1000) As String
+    Dim wav_fils(max_wav_fils) As String
     Dim err_list_wav As String = ""
     Dim first_time_resize As Long = -1
     Public work_folder As String = ""

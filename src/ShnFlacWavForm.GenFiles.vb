@@ -514,13 +514,13 @@ Partial Public Class ShnFlacWavForm
         ' The table holds at most 1000 entries, in slots 1 to 1000. Reaching the limit pushes the
         ' count to 1001, so the error is raised once and later files fail both tests and are
         ' ignored.
-        If last_gen_fils = 1000 Then
+        If last_gen_fils = max_gen_fils Then
             last_gen_fils = last_gen_fils + 1
             set_error_gen("error: more than 1000 files in folder - cannot process all of them")
             Exit Sub
         End If
 
-        If last_gen_fils < 1000 Then
+        If last_gen_fils < max_gen_fils Then
             Dim ext As String
             ext = get_file_extension(fil)
 

@@ -37,8 +37,8 @@ Partial Public Class ShnFlacWavForm
         err_list_gen = ""
         last_gen_fils = 0
         gen_fils = Nothing
-        ' ReDim gen_fils(1000) gives indices 0 to 1000, which is 1001 slots.
-        ReDim gen_fils(1000)
+        ' ReDim gen_fils(max_gen_fils) gives indices 0 to 1000, which is 1001 slots.
+        ReDim gen_fils(max_gen_fils)
         gen_flac_cnt = 0
         gen_md5_cnt = 0
         gen_ffp_cnt = 0
@@ -235,7 +235,7 @@ Partial Public Class ShnFlacWavForm
         ' before gathering so files from one stage do not carry into the next.
         last_gen_fils = 0
         gen_fils = Nothing
-        ReDim gen_fils(1000)
+        ReDim gen_fils(max_gen_fils)
         If make_ffp = -1 Or make_spec = -1 Then
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text
@@ -375,7 +375,7 @@ Partial Public Class ShnFlacWavForm
         Application.DoEvents()
         last_gen_fils = 0
         gen_fils = Nothing
-        ReDim gen_fils(1000)
+        ReDim gen_fils(max_gen_fils)
         If make_st5 = -1 Or make_spec = -1 Then
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text
@@ -531,7 +531,7 @@ Partial Public Class ShnFlacWavForm
         Application.DoEvents()
         last_gen_fils = 0
         gen_fils = Nothing
-        ReDim gen_fils(1000)
+        ReDim gen_fils(max_gen_fils)
         If make_spec = -1 Then
             If make_flac = -1 Then
                 from_dir = gen_output_folder.Text

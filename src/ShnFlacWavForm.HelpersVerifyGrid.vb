@@ -21,10 +21,10 @@ Partial Public Class ShnFlacWavForm
         Dim p As Integer
         ' The 1001st file sets the error once and pushes last_fils past 1000. After that neither
         ' branch runs, so further files are dropped silently.
-        If (last_fils = 1000) Then
+        If (last_fils = max_fils) Then
             last_fils = last_fils + 1
             set_error("error: more than 1000 files in folder - cannot process all of them")
-        ElseIf (last_fils < 1000) Then
+        ElseIf (last_fils < max_fils) Then
             last_fils = last_fils + 1
             fils(last_fils) = fil
             ext = get_file_extension(fil)

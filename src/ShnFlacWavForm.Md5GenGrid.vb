@@ -46,11 +46,9 @@ Partial Public Class ShnFlacWavForm
 
     Public Function is_mcs_gen_file(ByVal ff As String) As Long
         is_mcs_gen_file = False
-        ' The 16 must equal Len(mc_suffix). For example, "a_mychecksums.txt" has length 17, so Mid
-        ' starts at 2 and yields the suffix. The result is a Long, so True is stored as -1 and
-        ' False as 0.
-        If Len(ff) >= 16 Then
-            If Mid(ff, Len(ff) - 15, 16) = mc_suffix Then is_mcs_gen_file = True
+        ' The result is a Long, so True is stored as -1 and False as 0.
+        If Len(ff) >= Len(mc_suffix) Then
+            If right_old(ff, Len(mc_suffix)) = mc_suffix Then is_mcs_gen_file = True
         End If
 
         Exit Function

@@ -9,7 +9,7 @@ Partial Public Class ShnFlacWavForm
         last_fils = 0
         ' The list is rebuilt for every folder. The test loops read fils(1) through
         ' fils(last_fils), so index 0 is never used.
-        ReDim fils(1000)
+        ReDim fils(max_fils)
 
         ' Only the per-folder counts are reset here. The row error counts and test_tot_err_cnt
         ' keep accumulating across folders in a run.

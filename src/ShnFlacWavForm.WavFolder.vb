@@ -33,7 +33,7 @@ Partial Public Class ShnFlacWavForm
 
         wav_fils = Nothing
 
-        ReDim wav_fils(1000)
+        ReDim wav_fils(max_wav_fils)
 
         wav_wav_cnt = 0
         wav_spec_cnt = 0
@@ -261,13 +261,13 @@ Partial Public Class ShnFlacWavForm
 
         ' At exactly 1000, the counter is bumped to 1001 so the overflow message is raised once;
         ' every later call leaves through the >= 1000 check.
-        If last_wav_fils = 1000 Then
+        If last_wav_fils = max_wav_fils Then
             last_wav_fils = last_wav_fils + 1
             set_error_wav("error: more than 1000 files in folder - cannot process all of them")
             Exit Sub
         End If
 
-        If last_wav_fils >= 1000 Then
+        If last_wav_fils >= max_wav_fils Then
             Exit Sub
         End If
 

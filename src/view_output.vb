@@ -68,7 +68,7 @@ Public Class view_output
                         ' _mychecksums.txt file, otherwise blue.
                         If Mid(s3, 1, 3) = "===" Then
 
-                            c = InStr(1, s3, "_mychecksums.txt")
+                            c = InStr(1, s3, ShnFlacWavForm.mc_suffix)
                             If c > 0 Then
                                 test_output_DataGridView.Rows(test_output_DataGridView.Rows.Count - 1).Cells(0).Style.BackColor = Color.LightGreen
                             Else
